@@ -13,7 +13,7 @@ Namespace My
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = My.Forms.Main
+            Me.MainForm = My.Forms.MainForm
         End Sub
     End Class
 End Namespace

@@ -77,6 +77,15 @@ Namespace My.Resources
         End Property
         
         '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Friend ReadOnly Property Changelog() As String
+            Get
+                Return ResourceManager.GetString("Changelog", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
         Friend ReadOnly Property clean() As System.Drawing.Bitmap
@@ -495,6 +504,16 @@ Namespace My.Resources
         End Property
         
         '''<summary>
+        '''  Looks up a localized resource of type System.Byte[].
+        '''</summary>
+        Friend ReadOnly Property SubtitleEdit() As Byte()
+            Get
+                Dim obj As Object = ResourceManager.GetObject("SubtitleEdit", resourceCulture)
+                Return CType(obj,Byte())
+            End Get
+        End Property
+        
+        '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
         Friend ReadOnly Property tip() As System.Drawing.Bitmap
@@ -520,6 +539,16 @@ Namespace My.Resources
         Friend ReadOnly Property Unlock() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Unlock", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Friend ReadOnly Property VALRILIX() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("VALRILIX", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
             End Get
         End Property
