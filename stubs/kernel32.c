@@ -160,7 +160,7 @@ int GetPrivateProfileStringW(const char *app, const char *key, const char *def, 
 int WritePrivateProfileStringW(const char *app, const char *key, const char *value, const char *file)
 {
     Profile profile = read_profile(file);
-    size_t count, i, len;
+    size_t count, i, len = strlen(profile.text);
     char **lines = split_lines(profile.text, &count), *entry = NULL, *out, *path, *data;
     long heading, last, found;
     FILE *f;
@@ -169,7 +169,7 @@ int WritePrivateProfileStringW(const char *app, const char *key, const char *val
         entry = malloc(strlen(key) + strlen(value) + 2);
         sprintf(entry, "%s=%s", key, value);
     }
-    out = calloc(strlen(profile.text) + count * 2 + (entry ? strlen(entry) : 0) + strlen(app) + 16, 1);
+    out = calloc(len + count * 2 + (entry ? strlen(entry) : 0) + strlen(app) + 16, 1);
     for (i = 0; i < count; i++) {
         if ((long)i != found) {
             strcat(out, lines[i]);
