@@ -283,6 +283,8 @@ Partial Public Class MainForm
             ' The path is wrapped in quotes in the tooltip.
             SetOutputFolderToolStripMenuItem.ToolTipText = String.Concat(New String() {"Output folder: (Right mouse click to clear it)" & vbNewLine & """", OutputFolder, """"})
         End If
+        ' The converter's output folder switch follows the item as loaded.
+        RememberOutputFolderToolStripMenuItem_Click(Nothing, EventArgs.Empty)
     End Sub
 
 End Class

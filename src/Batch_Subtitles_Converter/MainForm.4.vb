@@ -404,6 +404,7 @@ Partial Public Class MainForm
             SetOutputFolderToolStripMenuItem.ToolTipText = "Output folder is cleared."
             RememberOutputFolderToolStripMenuItem.Enabled = False
             RememberOutputFolderToolStripMenuItem.Checked = False
+            RememberOutputFolderToolStripMenuItem_Click(sender, e)
             ToolStripDropDownButtonTools.DropDown.Close()
         End If
     End Sub

@@ -19,7 +19,7 @@ Public Class ReadmeForm
 
     End Sub
 
-    Private Sub CheckBoxWordwrap_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBoxWordwrap_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxWordwrap.CheckedChanged
 
         RichBoxReadme.WordWrap = CheckBoxWordwrap.Checked
 
