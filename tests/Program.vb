@@ -65,6 +65,11 @@ Public Module Program
         Return file
     End Function
 
+    ''' <summary>A file's text with each line break shown as "|".</summary>
+    Public Function ReadText(ByVal file As String) As String
+        Return IO.File.ReadAllText(file).Replace(vbCrLf, "|").Replace(vbLf, "|")
+    End Function
+
     Public Const Srt As String = "1|00:00:01,000 --> 00:00:03,500|Hello <i>world</i>||2|00:00:04,000 --> 00:00:06,000|Second|line|"
     Public Const Vtt As String = "WEBVTT||00:00:02.000 --> 00:00:04.250|<b>Bold</b> cue|"
     Public Const Ass As String = "[Script Info]|ScriptType: v4.00+||[V4+ Styles]|Format: Name, Fontname, Fontsize, PrimaryColour, SecondaryColour, OutlineColour, BackColour, Bold, Italic, Underline, StrikeOut, ScaleX, ScaleY, Spacing, Angle, BorderStyle, Outline, Shadow, Alignment, MarginL, MarginR, MarginV, Encoding|Style: Default,Arial,20,&H00FFFFFF,&H0000FFFF,&H00000000,&H00000000,0,0,0,0,100,100,0,0,1,2,2,2,10,10,10,1|Style: Top,Arial,16,&H00FFFFFF,&H0000FFFF,&H00000000,&H00000000,0,0,0,0,100,100,0,0,1,2,2,8,10,10,10,1||[Events]|Format: Layer, Start, End, Style, Name, MarginL, MarginR, MarginV, Effect, Text|Dialogue: 0,0:00:05.00,0:00:07.50,Default,,0,0,0,,{\i1}Italic{\i0}\Nnext, with comma|"
