@@ -33,6 +33,11 @@ Public Module Program
         Return target.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, args)
     End Function
 
+    ''' <summary>A control of a form by its name.</summary>
+    Public Function Find(Of T As Control)(ByVal form As Form, ByVal name As String) As T
+        Return DirectCast(form.Controls.Find(name, True).Single(), T)
+    End Function
+
     ''' <summary>Pumps the window messages until the worker has finished and its completion ran.</summary>
     Public Sub WaitFor(ByVal worker As ComponentModel.BackgroundWorker)
         Dim limit As DateTime = DateTime.Now.AddSeconds(30)
@@ -63,6 +68,11 @@ Public Module Program
         Directory.CreateDirectory(Path.GetDirectoryName(file))
         IO.File.WriteAllText(file, text.Replace("|", vbCrLf))
         Return file
+    End Function
+
+    ''' <summary>The settings file that SaveSettings writes beside the program.</summary>
+    Public Function SettingsFile() As String
+        Return Path.Combine(My.MyProject.Application.Info.DirectoryPath, "BatchSubtitlesConverter.ini")
     End Function
 
     ''' <summary>A file's text with each line break shown as "|".</summary>

@@ -475,6 +475,8 @@ Public Partial Class EditFont
     Private Sub ButtonApply_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonApply.Click
         ' useStyle must be set before Close, because FormClosing runs AtClosing, which reads it.
         useStyle = True
+        ' Saved first, as checking Apply Style loads the fonts and settings into this dialog again.
+        SaveSettings()
         MainForm.ApplyStyleToolStripMenuItem.Checked = True
         Close()
     End Sub
