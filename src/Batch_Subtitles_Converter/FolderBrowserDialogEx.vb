@@ -10,40 +10,28 @@ Public Class FolderBrowserDialogEx
     Public Property ShowFullPathInEditBox As Boolean
     Public Property NewStyle As Boolean
 
-    Public Property Description As String
-        Get
-            Return m_Dialog.Description
-        End Get
+    Public WriteOnly Property Description As String
         Set(ByVal value As String)
             m_Dialog.Description = value
         End Set
     End Property
 
-    Public Property ShowNewFolderButton As Boolean
-        Get
-            Return m_Dialog.ShowNewFolderButton
-        End Get
+    Public WriteOnly Property ShowNewFolderButton As Boolean
         Set(ByVal value As Boolean)
             m_Dialog.ShowNewFolderButton = value
         End Set
     End Property
 
-    Public Property RootFolder As Environment.SpecialFolder
-        Get
-            Return m_Dialog.RootFolder
-        End Get
+    Public WriteOnly Property RootFolder As Environment.SpecialFolder
         Set(ByVal value As Environment.SpecialFolder)
             m_Dialog.RootFolder = value
         End Set
     End Property
 
-    Public Property SelectedPath As String
+    Public ReadOnly Property SelectedPath As String
         Get
             Return m_Dialog.SelectedPath
         End Get
-        Set(ByVal value As String)
-            m_Dialog.SelectedPath = value
-        End Set
     End Property
 
     Public Function ShowDialog() As DialogResult
