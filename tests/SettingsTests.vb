@@ -70,12 +70,13 @@ Public Class SettingsTests
         Assert.Equal(Drawing.Color.Blue.ToArgb(), Find(Of Panel)(style, "panelOutlineColor").BackColor.ToArgb())
     End Sub
 
-    ''' <summary>Converts the file in a new session of the main window, and returns its folder's files.</summary>
-    Private Shared Sub ConvertInANewSession(ByVal file As String, Optional ByVal clearOutputFolder As Boolean = False)
+    ''' <summary>Converts the file in a new session of the main window.</summary>
+    Private Shared Sub ConvertInANewSession(ByVal file As String, Optional ByVal clearOutputFolder As Boolean = False, Optional ByVal resetSettings As Boolean = False)
         Dim form As MainForm = StartMainForm()
         If clearOutputFolder Then
             CallPrivate(form, "SetOutputFolderToolStripMenuItem_MouseDown", form.SetOutputFolderToolStripMenuItem, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
         End If
+        If resetSettings Then form.ResetSettingsToolStripMenuItem.PerformClick()
         AddFiles(form, file)
         form.ComboBoxFormat.Text = "WebVTT"
         Using closer As New DialogCloser(Of GetaLic)
@@ -85,7 +86,7 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub TheRememberedOutputFolderIsUsedAfterARestartUntilItIsCleared()
+    Public Sub TheRememberedOutputFolderIsUsedAfterARestartUntilItIsClearedOrReset()
         Dim folder As String = NewFolder()
         Dim output As String = NewFolder()
         Dim form As MainForm = StartMainForm()
@@ -96,6 +97,8 @@ Public Class SettingsTests
         Assert.True(IO.File.Exists(Path.Combine(output, "a.vtt")))
         ConvertInANewSession(WriteFile(folder, "b.srt", Srt), clearOutputFolder:=True)
         Assert.True(IO.File.Exists(Path.Combine(folder, "b.vtt")))
+        ConvertInANewSession(WriteFile(folder, "c.srt", Srt), resetSettings:=True)
+        Assert.True(IO.File.Exists(Path.Combine(folder, "c.vtt")))
         Assert.Equal({"a.vtt"}, Directory.GetFiles(output).Select(Function(f) Path.GetFileName(f)))
     End Sub
 

@@ -343,6 +343,7 @@ Partial Public Class MainForm
         ComboBoxAdjustTime.Text = ""
         OverwriteFilesToolStripMenuItem.Checked = False
         RememberOutputFolderToolStripMenuItem.Checked = False
+        RememberOutputFolderToolStripMenuItem_Click(sender, e)
         ' Checking this raises CheckedChanged, which sets NewStyleFolderBrowseDialog to True.
         BrowseFolderDialogNewStyleToolStripMenuItem.Checked = True
     End Sub
