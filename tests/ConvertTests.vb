@@ -9,11 +9,7 @@ Public Class ConvertTests
         Dim form As MainForm = StartMainForm()
         AddFiles(form, files)
         form.ComboBoxFormat.Text = "WebVTT"
-        Using closer As New DialogCloser(Of GetaLic)
-            CallPrivate(form, "ButtonConvert_Click", Nothing, EventArgs.Empty)
-            WaitFor(form.BackgroundWorkerConvert)
-            Assert.Equal(1, closer.Shown)
-        End Using
+        Assert.Equal(1, PressConvert(form))
         Assert.Equal("WEBVTT||00:00:01.000 --> 00:00:03.500|Hello <i>world</i>||00:00:04.000 --> 00:00:06.000|Second|line||", ReadText(Path.Combine(folder, "a.vtt")))
         Assert.Contains("00:00:05.000 --> 00:00:07.500|<i>Italic</i>|next, with comma|", ReadText(Path.Combine(folder, "c.vtt")))
         Assert.Equal({"Done.", "Skipped, the output file already exists.", "Done.", "Waiting..."}, form.ListViewFiles.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
@@ -36,10 +32,7 @@ Public Class ConvertTests
         form.TimeUpDownAdjustTime.TimeCode = TimeCode.FromSeconds(0.5)
         form.OverwriteFilesToolStripMenuItem.Checked = True
         form.RemoveUneededSpacesToolStripMenuItem.Checked = True
-        Using closer As New DialogCloser(Of GetaLic)
-            CallPrivate(form, "ButtonConvert_Click", Nothing, EventArgs.Empty)
-            WaitFor(form.BackgroundWorkerConvert)
-        End Using
+        PressConvert(form)
         Dim lines As String() = IO.File.ReadAllLines(Path.Combine(folder, "a.ass"))
         Assert.Contains("Dialogue: 0,0:00:00.70,0:00:03.70,Default,,0,0,0,,Hello {\i1}world{\i0}", lines)
         Assert.Contains("Dialogue: 0,0:00:04.30,0:00:06.70,Default,,0,0,0,,Second\Nline", lines)

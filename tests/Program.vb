@@ -56,6 +56,15 @@ Public Module Program
         WaitFor(form.BackgroundWorkerAddFiles)
     End Sub
 
+    ''' <summary>Presses Convert and waits for the run; tells how often the limited version's GetaLic showed (each is closed).</summary>
+    Public Function PressConvert(ByVal form As MainForm) As Integer
+        Using closer As New DialogCloser(Of GetaLic)
+            CallPrivate(form, "ButtonConvert_Click", Nothing, EventArgs.Empty)
+            WaitFor(form.BackgroundWorkerConvert)
+            Return closer.Shown
+        End Using
+    End Function
+
     ''' <summary>A new empty folder of the test's own.</summary>
     Public Function NewFolder() As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "bsc-" & Guid.NewGuid().ToString("N"))

@@ -79,10 +79,7 @@ Public Class SettingsTests
         If resetSettings Then form.ResetSettingsToolStripMenuItem.PerformClick()
         AddFiles(form, file)
         form.ComboBoxFormat.Text = "WebVTT"
-        Using closer As New DialogCloser(Of GetaLic)
-            CallPrivate(form, "ButtonConvert_Click", Nothing, EventArgs.Empty)
-            WaitFor(form.BackgroundWorkerConvert)
-        End Using
+        PressConvert(form)
     End Sub
 
     <Fact>

@@ -32,10 +32,7 @@ Public Class StyleTests
         Find(Of CheckBox)(style, "checkBoxUseSSStyle").Checked = True
         CallPrivate(style, "ButtonApply_Click", Nothing, EventArgs.Empty)
         Assert.True(form.ApplyStyleToolStripMenuItem.Checked)
-        Using closer As New DialogCloser(Of GetaLic)
-            CallPrivate(form, "ButtonConvert_Click", Nothing, EventArgs.Empty)
-            WaitFor(form.BackgroundWorkerConvert)
-        End Using
+        PressConvert(form)
         Assert.Contains(",,{\an8}{\i1}{\b1}{\fn" & fontName & "\c&H0000FF&\fs30}Hello {\i1}world{\i0}{\fn\c\fs}{\b0}{\i0}|", ReadText(Path.Combine(folder, "a.ass")))
     End Sub
 
