@@ -39,6 +39,20 @@ Public Class ConvertTests
     End Sub
 
     <Fact>
+    Public Sub AFileThatFailsShowsItsErrorAndTheRunGoesOn()
+        Dim folder As String = NewFolder()
+        Dim form As MainForm = StartMainForm()
+        AddFiles(form, WriteFile(folder, "a.srt", Srt), WriteFile(folder, "b.srt", Srt))
+        form.ComboBoxFormat.Text = "WebVTT"
+        SetField(form, "OutputFolder", Path.Combine(folder, "gone {1}"))
+        form.RememberOutputFolderToolStripMenuItem.Checked = True
+        CallPrivate(form, "RememberOutputFolderToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        PressConvert(form)
+        Assert.All(form.ListViewFiles.Items.Cast(Of ListViewItem), Sub(i) Assert.Contains("gone {1}", i.SubItems(1).Text))
+        Assert.Equal("0 of 2 files were converted.", form.LabelStatus.Text)
+    End Sub
+
+    <Fact>
     Public Sub EachFormatReadsBackWhatItWrites()
         Dim folder As String = NewFolder()
         Dim file As String = WriteFile(folder, "a.srt", "1|00:00:01,000 --> 00:00:02,000|<font face=""Arial"" color=""#ff0000"">Red</font> and <b>bold</b>|{\an8}top|")
@@ -107,7 +121,7 @@ Public Class ConvertTests
         Dim folder As String = NewFolder()
         Dim file As String = WriteFile(folder, "a.srt", Srt)
         Assert.Contains("|{\an8}<u><i><b><font face=""Times New Roman"" color=""#00ff00"" size=""30"">Hello <i>world</i></font></b></i></u>|",
-                        Convert(file, "SubRip", "/font:""Times New Roman""", "/color:#00ff00", "/size:30", "/bold", "/italic", "/underline", "/align:{\\an8}"))
+                        Convert(file, "SubRip", "/font:""Times New Roman""", "/color:#00ff00", "/size:30", "/bold", "/italic", "/underline", "/align:{\an8}"))
         Assert.Contains("|<b>Hello world</b>|", Convert(file, "SubRip", "/fontnormal", "/bold"))
         Assert.Contains(",,{\bord2\1c&H00FFFFFF&}Hello {\i1}world{\i0}|", Convert(file, "AdvancedSubStationAlpha", "/color:""{\bord2\1c&H00FFFFFF&}""", "/assstyle"))
         Assert.Contains("|Hello <i>world</i>|", Convert(file, "SubRip", "/color:""{\bord2}""", "/assstyle"))

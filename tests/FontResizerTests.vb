@@ -4,12 +4,15 @@ Public Class FontResizerTests
     Public Sub TheResizerChangesTheDefaultOrEveryStyle()
         Dim folder As String = NewFolder()
         Dim file As String = WriteFile(folder, "a.ass", Ass)
+        Dim ansi As Text.Encoding = Text.Encoding.GetEncoding(1252)
+        Dim ansiFile As String = Path.Combine(folder, "c.ass")
+        IO.File.WriteAllText(ansiFile, Ass.Replace("|", vbCrLf).Replace("Italic", "Café"), ansi)
         My.MyProject.Forms.ASSStylesFontResizer = Nothing
         Dim resizer As ASSStylesFontResizer = My.MyProject.Forms.ASSStylesFontResizer
         CallPrivate(resizer, "ASSStylesFontResizer_Load", Nothing, EventArgs.Empty)
-        Dim data As New DataObject(DataFormats.FileDrop, New String() {file, WriteFile(folder, "b.srt", Srt)})
+        Dim data As New DataObject(DataFormats.FileDrop, New String() {file, WriteFile(folder, "b.srt", Srt), ansiFile})
         CallPrivate(resizer, "ListViewFiles_DragDrop", resizer.ListViewFiles, New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
-        Assert.Equal({"a.ass"}, resizer.ListViewFiles.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+        Assert.Equal({"a.ass", "c.ass"}, resizer.ListViewFiles.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
         resizer.NumericUpDownStylesFontSize.Value = 5
         resizer.ComboBoxStylesFontSizeApplyTo.SelectedIndex = 1
         CallPrivate(resizer, "ButtonResize_Click", Nothing, EventArgs.Empty)
@@ -25,7 +28,9 @@ Public Class FontResizerTests
         Assert.Contains("Style: Default,Arial,20,&H00FFFFFF,&H0000FFFF,&H00000000,&H00000000,0,0,0,0,100,100,0,0,1,2,2,2,10,10,10,1", lines)
         Assert.Contains("Style: Top,Arial,11,&H00FFFFFF,&H0000FFFF,&H00000000,&H00000000,0,0,0,0,100,100,0,0,1,2,2,8,10,10,10,1", lines)
         Assert.Contains("Dialogue: 0,0:00:05.00,0:00:07.50,Default,,0,0,0,,{\i1}Italic{\i0}\Nnext, with comma", lines)
-        Assert.Equal("Done.", resizer.ListViewFiles.Items(0).SubItems(1).Text)
+        Assert.Equal({"Done.", "Done."}, resizer.ListViewFiles.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
+        ' A file in the ANSI code page keeps its accented letters and its encoding.
+        Assert.Contains("Dialogue: 0,0:00:05.00,0:00:07.50,Default,,0,0,0,,{\i1}Café{\i0}\Nnext, with comma", IO.File.ReadAllLines(ansiFile, ansi))
     End Sub
 
 End Class

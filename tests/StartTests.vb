@@ -10,6 +10,7 @@ Public Class StartTests
     Private ReadOnly m_Folder As String = NewFolder()
     Private ReadOnly m_Home As String = NewFolder()
     Private m_Program As Process
+    Private m_StartIn As String = m_Folder
 
     Public Sub New()
         Dim source As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "src", "bin")
@@ -23,7 +24,7 @@ Public Class StartTests
     End Sub
 
     Private Sub Start(ParamArray files As String())
-        Dim info As New ProcessStartInfo("mono", "BatchSubtitlesConverter.exe " & String.Join(" ", files)) With {.WorkingDirectory = m_Folder, .UseShellExecute = False}
+        Dim info As New ProcessStartInfo("mono", Path.Combine(m_Folder, "BatchSubtitlesConverter.exe") & " " & String.Join(" ", files)) With {.WorkingDirectory = m_StartIn, .UseShellExecute = False}
         info.EnvironmentVariables("MONO_IOMAP") = "all"
         info.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(m_Home, ".config")
         m_Program = Process.Start(info)
@@ -53,8 +54,11 @@ Public Class StartTests
         Xdotool("mousemove --window " & window & " " & x & " " & y & " click 1")
     End Sub
 
-    <Fact>
-    Public Sub TheProgramStartsLimitedOnceTheLicenseIsAgreed()
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub TheProgramStartsLimitedOnceTheLicenseIsAgreed(ByVal fromAnotherFolder As Boolean)
+        If fromAnotherFolder Then m_StartIn = m_Home
         Start()
         Click(WaitForWindow("^Agree$"))
         Assert.True(IO.File.Exists(Path.Combine(m_Folder, "Readme.txt")))

@@ -29,11 +29,17 @@ Public Class StyleTests
         Find(Of RadioButton)(style, "radioButtonTopCenter").Checked = True
         Find(Of NumericUpDown)(style, "numericUpDownFontSize").Value = 30
         Find(Of Panel)(style, "panelPrimaryColor").BackColor = Drawing.Color.Red
-        Find(Of CheckBox)(style, "checkBoxUseSSStyle").Checked = True
         CallPrivate(style, "ButtonApply_Click", Nothing, EventArgs.Empty)
         Assert.True(form.ApplyStyleToolStripMenuItem.Checked)
         PressConvert(form)
         Assert.Contains(",,{\an8}{\i1}{\b1}{\fn" & fontName & "\c&H0000FF&\fs30}Hello {\i1}world{\i0}{\fn\c\fs}{\b0}{\i0}|", ReadText(Path.Combine(folder, "a.ass")))
+        ' With the ASS\SSA style the primary colour goes in its block instead of a plain /color.
+        style = My.MyProject.Forms.Batch_Subtitles_Converter_EditFont
+        CallPrivate(style, "EditFont_Load", Nothing, EventArgs.Empty)
+        Find(Of CheckBox)(style, "checkBoxUseSSStyle").Checked = True
+        style.AtClosing()
+        Assert.Equal(1, EditFont.argListStyle.Where(Function(a) a.StartsWith("/color:""{\bord") AndAlso a.Contains("\1c&H000000FF&")).Count())
+        Assert.Contains("/assstyle", EditFont.argListStyle)
     End Sub
 
 End Class

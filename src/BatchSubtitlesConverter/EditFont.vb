@@ -57,7 +57,9 @@ Public Class EditFont
                                 NewColor = Color.LightGray
                             End If
                         End If
-                        g.FillRectangle(New SolidBrush(NewColor), x, y, 9, 9)
+                        Using CellBrush As New SolidBrush(NewColor)
+                            g.FillRectangle(CellBrush, x, y, 9, 9)
+                        End Using
                     Next
                 Next
             End If
@@ -479,8 +481,8 @@ Public Class EditFont
         panelSecondaryColor.BackColor = If(Secndclr <> "", SEngine.HexColorToRbgColor(Secndclr), Color.White)
         panelOutlineColor.BackColor = If(OutLineclr <> "", SEngine.HexColorToRbgColor(OutLineclr), Color.Yellow)
         panelBackColor.BackColor = If(ShadowClr <> "", SEngine.HexColorToRbgColor(ShadowClr), Color.Black)
-        numericUpDownOutline.Value = If(Oultine <> "" AndAlso IsNumeric(Oultine), Val(Oultine), 2)
-        numericUpDownShadowWidth.Value = If(Shwadow <> "" AndAlso IsNumeric(Shwadow), Val(Shwadow), 1)
+        numericUpDownOutline.Value = If(Oultine <> "" AndAlso IsNumeric(Oultine), CDec(Oultine), 2)
+        numericUpDownShadowWidth.Value = If(Shwadow <> "" AndAlso IsNumeric(Shwadow), CDec(Shwadow), 1)
 
         Dim ColorCodes As String = INIClass.INIRead(path, "FontStyle", "CustomColors")
         If ColorCodes.Trim <> "" Then
@@ -531,7 +533,7 @@ Public Class EditFont
                     SEngine.SE.SENormal = " /n"
                 End If
 
-                ' Values equal to the defaults (Arial, "#ffffff", size 22, the "{\\an2}"
+                ' Values equal to the defaults (Arial, "#ffffff", size 22, the "{\an2}"
                 ' alignment) are left out of the converter options.
                 SEngine.SE.SEFont = If(comboBoxFontName.Text <> "Arial", " /font:" & """" & comboBoxFontName.Text & """", "")
                 ' The ASS/SSA tag block and the plain /color option exclude each other. With the
@@ -559,10 +561,9 @@ Public Class EditFont
                 SEngine.SE.SEBold = If(checkBoxFontBold.Checked, " /b", "")
                 SEngine.SE.SEItalic = If(checkBoxFontItalic.Checked, " /i", "")
                 SEngine.SE.SEUnderLine = If(checkBoxFontUnderline.Checked, " /u", "")
-                ' In VB the literal "{\\an2}" holds two backslashes, so alignStr must match it
-                ' character for character to leave out /align. Any other value, including one with
-                ' a single backslash, is passed on.
-                SEngine.SE.SEAlign = If(alignStr <> "{\\an2}", " /align:" & alignStr, "")
+                ' alignStr must match the bottom-centre tag character for character to leave out
+                ' /align. Any other value is passed on.
+                SEngine.SE.SEAlign = If(alignStr <> "{\an2}", " /align:" & alignStr, "")
 
                 SEngine.SE.SESize = If(numericUpDownFontSize.Value = 22, "", " /size:" & numericUpDownFontSize.Value.ToString)
             End If

@@ -51,6 +51,9 @@ Public Class Main
                                               ByVal cbFileInfo As UInteger, _
                                               ByVal uFlags As UInteger) As UInteger
         End Function
+        <DllImport("user32.dll")> _
+        Public Shared Function DestroyIcon(ByVal hIcon As IntPtr) As Boolean
+        End Function
     End Class
 
     ''' <summary>
@@ -83,7 +86,7 @@ Public Class Main
                 Dim openfile As New OpenFileDialog
                 With openfile
                     .FileName = ""
-                    .Filter = "Supported files|aqt;*.ass;*.ats;*.c;*.caption;*.cip;*.crk;*.csv;*.fcpxml;*.html;*.itt;" & _
+                    .Filter = "Supported files|*.aqt;*.ass;*.ats;*.c;*.caption;*.cip;*.crk;*.csv;*.fcpxml;*.html;*.itt;" & _
                               "*.json;*.mks;*.mkv;*.mpl;*.rt;*.rtf;*.sbv;*.scc;*.smi;*.srt;*.ssa;*.stl;*.stp;*.sub;" & _
                               "*.subtitle;*.titl;*.trs;*.tts;*.ttxt;*.txt;*.utx;*.vtt;*.wsrt;*.xml;*.xsubtitle;*.zeg" & _
                               "|All files (*.*)|*.*"
@@ -124,14 +127,16 @@ Public Class Main
         Dim handle2 As IntPtr
         Dim fi As New SHFILEINFO
         ' With the 16x16 image list set in the designer, this branch always asks for the small
-        ' icon.
-        If ImageList_Icons.ImageSize.Height >= 16 Then
+        ' icon; a larger list gets the large one.
+        If ImageList_Icons.ImageSize.Height <= 16 Then
             handle2 = Win32_Unicode.SHGetFileInfoW(filepaths, 0, fi, Marshal.SizeOf(fi), Win32_Unicode.SHGFI_ICON Or Win32_Unicode.SHGFI_SMALLICON)
         Else
             handle1 = Win32_Unicode.SHGetFileInfoW(filepaths, 0, fi, Marshal.SizeOf(fi), Win32_Unicode.SHGFI_ICON Or Win32_Unicode.SHGFI_LARGEICON)
         End If
         Dim myIcon As Icon = Icon.FromHandle(fi.hIcon)
         ImageList_Icons.Images.Add(myIcon)
+        ' The image list keeps its own copy of the icon, so the shell's handle is released.
+        Win32_Unicode.DestroyIcon(fi.hIcon)
         ' Each row holds four sub-items although only two columns exist: file name, result text,
         ' full path, and an error flag that is "" or "Error". Duplicate checks and the worker both
         ' read the path in sub-item 2. ImageIndex is then set to the image just added, replacing
@@ -165,6 +170,9 @@ Public Class Main
     End Sub
 
     Private Sub ListView_Files_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ListView_Files.DragDrop
+        ' A drop while the previous batch is still being added is ignored: the worker is reading
+        ' FilesList and cannot be started twice.
+        If BackgroundWorker_ADDFiles.IsBusy Then Exit Sub
         B_Convert.Enabled = False
         ' The dropped paths replace whatever was queued before. Convert stays disabled until the
         ' add worker's completion handler enables it again.
@@ -192,12 +200,14 @@ Public Class Main
                 Catch ex As Exception
                     MsgBox("Cannot export file!", MsgBoxStyle.Critical, "Error!")
                     Me.Close()
+                    Exit Sub
                 End Try
                 If My.Computer.FileSystem.FileExists(SubtitleExe) = False Then
                     MsgBox("file is not exits!" + Chr(13) + Chr(10) + _
                            "Please download the Patch Subtitles Converter and try again.", _
                            MsgBoxStyle.Exclamation, "Confirmation")
                     Me.Close()
+                    Exit Sub
                 End If
                 If ((C_ToFPS.Enabled = True) AndAlso (C_ToFPS.Text.Trim = "")) Then
                     ' YesNo (4) with Question and Critical shows the exclamation icon, since 16 +
@@ -234,6 +244,7 @@ Public Class Main
                     L_CleanOutputFolder.Enabled = False
                     ProgressBar1.Visible = True
                     B_Convert.Text = "Cancel"
+                    toolStripMainMenu.Enabled = False
                     BackgroundWorker_Convert.RunWorkerAsync()
                 Else
                     ' OkCancel (1) plus AbortRetryIgnore (2) gives 3, the YesNoCancel button set,
@@ -398,9 +409,10 @@ Public Class Main
                         ' Kept in a shared field so the Cancel button, form closing and the
                         ' completion handler can all kill the running converter.
                         TerminateProc = fileProcess
+                        ' The handler is attached before the start, so no early output line is lost.
+                        AddHandler fileProcess.OutputDataReceived, AddressOf fileProcessOutputDataReceived
                         fileProcess.Start()
                         fileProcess.BeginOutputReadLine()
-                        AddHandler fileProcess.OutputDataReceived, AddressOf fileProcessOutputDataReceived
                         ' Blocks the worker until the converter exits, so a cancel request is seen
                         ' only between files unless the process is killed.
                         fileProcess.WaitForExit()
@@ -602,7 +614,7 @@ Public Class Main
             Timer_Animate.Enabled = True
             Me.Enabled = True
         End If
-        If Val(My.Computer.Info.OSVersion.Substring(0, 1)) >= 6 Then
+        If Val(My.Computer.Info.OSVersion.Split("."c)(0)) >= 6 Then
             Try
                 TreeListViewUXTheme.SetWindowTheme(Me.ListView_Files.Handle, "explorer", Nothing)
                 TreeListViewUXTheme.SendMessage(Me.ListView_Files.Handle, 4150, 65536, 65536)
@@ -724,6 +736,8 @@ Public Class Main
 
     Private Sub AddFilesToolStripMenuItem_Click(ByVal sender As System.Object, _
                                                 ByVal e As System.EventArgs) Handles L_AddFiles.Click
+        ' FilesList is cleared below, so nothing is added while the worker still reads it.
+        If BackgroundWorker_ADDFiles.IsBusy Then Exit Sub
         Dim OpenFileDialog As New OpenFileDialog
         With OpenFileDialog
             .FileName = ""
@@ -948,9 +962,9 @@ Public Class Main
             If My.Computer.FileSystem.FileExists(i) Then
                 If FindMySpecificStringInListView(i, ListView_Files) = False Then
                     ' A file is added once for each SubtitleFormat extension that its lower-cased
-                    ' path ends with.
+                    ' path ends with, the extension lower-cased too.
                     For Each str As String In SubtitleFormat.Split(";")
-                        If i.ToLower.EndsWith(str.Replace("*", "")) Then
+                        If i.ToLower.EndsWith(str.Replace("*", "").ToLower) Then
                             Call GetIcons(i)
                         End If
                     Next
@@ -1000,7 +1014,7 @@ Public Class Main
 
     Public Sub ProcessFile(ByVal path As String)
         For Each str As String In SubtitleFormat.Split(";")
-            If path.ToLower.EndsWith(str.Replace("*", "")) Then
+            If path.ToLower.EndsWith(str.Replace("*", "").ToLower) AndAlso Not FindMySpecificStringInListView(path, ListView_Files) Then
                 Call GetIcons(path)
             End If
         Next
@@ -1112,7 +1126,8 @@ Public Class Main
 
     Private Sub ClearListToolStripMenuItem_Click(ByVal sender As System.Object, _
                                                  ByVal e As System.EventArgs) Handles ClearListToolStripMenuItem.Click
-        If ListView_Files.Items.Count > 0 Then
+        ' As with Remove, the list is not cleared while a worker indexes into it.
+        If ListView_Files.Items.Count > 0 AndAlso Not (BackgroundWorker_ADDFiles.IsBusy) AndAlso Not (BackgroundWorker_Convert.IsBusy) Then
             Dim ClearIt As MsgBoxResult
             ClearIt = MsgBox("Clear all files?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirmation")
             If ClearIt = MsgBoxResult.Yes Then

@@ -151,7 +151,9 @@ Public Class ASSStylesFontResizer
         Me.ButtonClear.Enabled = False
         Me.ButtonResize.Enabled = False
 
-        Me.BackgroundWorkerResize.RunWorkerAsync()
+        ' The worker gets the choices and the listed paths as they are now, and reports each row's
+        ' status back to this thread, so it touches no control.
+        Me.BackgroundWorkerResize.RunWorkerAsync(New Object() {Me.ComboBoxStylesFontSizeApplyTo.SelectedIndex = 0, Me.ComboBoxStylesFontSize.SelectedIndex = 0, CInt(Me.NumericUpDownStylesFontSize.Value), Me.ListViewFiles.Items.Cast(Of ListViewItem).Select(Function(row) CStr(row.Tag)).ToArray})
 
     End Sub
 
@@ -216,15 +218,12 @@ Public Class ASSStylesFontResizer
 
     Private Sub BackgroundWorkerResize_DoWork(sender As Object, e As DoWorkEventArgs) Handles BackgroundWorkerResize.DoWork
 
-        ' This shared setting lets the worker read the combo boxes and write list items from its
-        ' own thread, and it stays off for every control after the first run.
-        Control.CheckForIllegalCrossThreadCalls = False
-
-        Dim ApplyToAllStyles As Boolean = CBool(Me.ComboBoxStylesFontSizeApplyTo.SelectedIndex = 0)
+        Dim ApplyToAllStyles As Boolean = CBool(e.Argument(0))
         ' DecreaseFontSize is True for index 0, "Increase Size By :", and a True value adds
         ' FontSize below; index 1 subtracts it.
-        Dim DecreaseFontSize As Boolean = CBool(Me.ComboBoxStylesFontSize.SelectedIndex = 0)
-        Dim FontSize As Integer = CInt(Me.NumericUpDownStylesFontSize.Value)
+        Dim DecreaseFontSize As Boolean = CBool(e.Argument(1))
+        Dim FontSize As Integer = CInt(e.Argument(2))
+        Dim Files As String() = e.Argument(3)
         Dim CurrentFile As String = ""
 
         Dim Index As Integer
@@ -232,24 +231,33 @@ Public Class ASSStylesFontResizer
         Try
 
             'Set Default Status For All Files
-            For i As Integer = 0 To Me.ListViewFiles.Items.Count - 1
+            For i As Integer = 0 To Files.Length - 1
                 ' Statuses are reset so a rerun does not show results from the previous run.
-                Me.ListViewFiles.Items.Item(i).SubItems(1).Text = "Waiting..."
+                BackgroundWorkerResize.ReportProgress(i, "Waiting...")
             Next
 
             'Start Processing
-            For i As Integer = 0 To Me.ListViewFiles.Items.Count - 1
+            For i As Integer = 0 To Files.Length - 1
 
                 ' Cancelling between files leaves the remaining rows at "Waiting...".
                 If BackgroundWorkerResize.CancellationPending Then Exit Sub
 
-                Me.ListViewFiles.Items.Item(i).SubItems(1).Text = "InProgress..."
+                BackgroundWorkerResize.ReportProgress(i, "InProgress...")
 
-                CurrentFile = CStr(Me.ListViewFiles.Items.Item(i).Tag)
+                CurrentFile = Files(i)
 
                 Dim strBuilder As New StringBuilder
 
-                Dim styleslines As String() = IO.File.ReadAllLines(CurrentFile)
+                ' A file that is not valid UTF-8 is read, and written back, in the system's ANSI
+                ' code page, so its accented letters are kept.
+                Dim FileEncoding As Encoding = New UTF8Encoding(False, True)
+                Dim styleslines As String()
+                Try
+                    styleslines = IO.File.ReadAllLines(CurrentFile, FileEncoding)
+                Catch ex As DecoderFallbackException
+                    FileEncoding = Encoding.GetEncoding(Globalization.CultureInfo.CurrentCulture.TextInfo.ANSICodePage)
+                    styleslines = IO.File.ReadAllLines(CurrentFile, FileEncoding)
+                End Try
 
                 For Each styleline As String In styleslines
                     If BackgroundWorkerResize.CancellationPending Then Exit For
@@ -288,16 +296,15 @@ Public Class ASSStylesFontResizer
 
                 ' A file cancelled mid-scan is never written, so it keeps its original content.
                 If BackgroundWorkerResize.CancellationPending Then
-                    Me.ListViewFiles.Items.Item(i).SubItems(1).Text = "Cancelled."
+                    BackgroundWorkerResize.ReportProgress(i, "Cancelled.")
                     Exit Sub
                 End If
 
                 ' AppendLine uses Environment.NewLine, so line endings become CRLF and a trailing
-                ' newline is added; WriteAllText without an encoding writes UTF-8 without a byte
-                ' order mark.
-                IO.File.WriteAllText(CurrentFile, strBuilder.ToString)
+                ' newline is added; UTF-8 is written without a byte order mark.
+                IO.File.WriteAllText(CurrentFile, strBuilder.ToString, FileEncoding)
 
-                Me.ListViewFiles.Items.Item(i).SubItems(1).Text = "Done."
+                BackgroundWorkerResize.ReportProgress(i, "Done.")
 
                 Index += 1
 
@@ -310,6 +317,10 @@ Public Class ASSStylesFontResizer
             MessageBox.Show(ex.Message, "Confirmation", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
 
+    End Sub
+
+    Private Sub BackgroundWorkerResize_ProgressChanged(sender As Object, e As ProgressChangedEventArgs) Handles BackgroundWorkerResize.ProgressChanged
+        Me.ListViewFiles.Items.Item(e.ProgressPercentage).SubItems(1).Text = CStr(e.UserState)
     End Sub
 
     Private Sub BackgroundWorkerResize_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BackgroundWorkerResize.RunWorkerCompleted

@@ -132,7 +132,7 @@ Public Class CommandLineConvert
         For Each style As String() In {New String() {"bold", "b"}, New String() {"italic", "i"}, New String() {"underline", "u"}}
             If options.ContainsKey(style(0)) Then text = "<" & style(1) & ">" & text & "</" & style(1) & ">"
         Next
-        If options.ContainsKey("align") Then text = options("align").Replace("\\", "\") & text
+        If options.ContainsKey("align") Then text = options("align") & text
         If color.StartsWith("{") AndAlso options.ContainsKey("assstyle") AndAlso subStationAlpha Then text = color & text
         Return text
     End Function

@@ -143,8 +143,8 @@ Public Partial Class EditFont
         INIModule.INIWrite_Ansi(MyIniFile, iniSection, "SecondaryColor", SEngine.ColorToHex(panelSecondaryColor.BackColor))
         INIModule.INIWrite_Ansi(MyIniFile, iniSection, "OutlineColor", SEngine.ColorToHex(panelOutlineColor.BackColor))
         INIModule.INIWrite_Ansi(MyIniFile, iniSection, "ShadowColor", SEngine.ColorToHex(panelBackColor.BackColor))
-        ' Decimal text follows the current culture, so 2.5 may be stored as "2,5". Val on reading
-        ' stops at the comma.
+        ' Decimal text follows the current culture, so 2.5 may be stored as "2,5"; LoadSettings
+        ' reads it back with CDec in the same culture.
         INIModule.INIWrite_Ansi(MyIniFile, iniSection, "Outline", numericUpDownOutline.Value)
         INIModule.INIWrite_Ansi(MyIniFile, iniSection, "Shadow", numericUpDownShadowWidth.Value)
         Dim sb As New StringBuilder()
@@ -231,8 +231,8 @@ Public Partial Class EditFont
         panelSecondaryColor.BackColor = If(secondaryColor <> "", SEngine.HexColorToRbgColor(secondaryColor), Color.White)
         panelOutlineColor.BackColor = If(outlineColor <> "", SEngine.HexColorToRbgColor(outlineColor), Color.Yellow)
         panelBackColor.BackColor = If(shadowColor <> "", SEngine.HexColorToRbgColor(shadowColor), Color.Black)
-        numericUpDownOutline.Value = If(outline <> "" AndAlso IsNumeric(outline), Val(outline), 2)
-        numericUpDownShadowWidth.Value = If(shadow <> "" AndAlso IsNumeric(shadow), Val(shadow), 1)
+        numericUpDownOutline.Value = If(outline <> "" AndAlso IsNumeric(outline), CDec(outline), 2)
+        numericUpDownShadowWidth.Value = If(shadow <> "" AndAlso IsNumeric(shadow), CDec(shadow), 1)
         customColorstr = INIModule.INIRead(MyIniFile, "FontStyle", "CustomColors")
         ' Splitting "a;b;...;p;" gives 17 parts, the last one empty. New Integer(16) has 17 slots
         ' (0..16), so they fit, and the empty part becomes Val("") = 0.
@@ -289,7 +289,9 @@ Public Partial Class EditFont
                             End If
                         End If
 
-                        g.FillRectangle(New SolidBrush(c), X, y, 9, 9)
+                        Using cellBrush As New SolidBrush(c)
+                            g.FillRectangle(cellBrush, X, y, 9, 9)
+                        End Using
                     Next
                 Next
             End If
@@ -399,10 +401,10 @@ Public Partial Class EditFont
                     argListStyle.Add("/font:" & """" & comboBoxFontName.Text & """")
                 End If
 
-                ' A non-empty colorStr takes the plain /color path, so the ASS branch runs only
-                ' while colorStr is empty. Only the exact string "#ffffff" counts as white here,
-                ' and white adds an empty entry rather than /color.
-                If colorStr <> "" AndAlso checkBoxUseSSStyle.Checked Then
+                ' Without the ASS\SSA style a non-empty colorStr gives the plain /color; with it the
+                ' ASS block carries the colours instead. Only the exact string "#ffffff" counts as
+                ' white here, and white adds an empty entry rather than /color.
+                If colorStr <> "" AndAlso Not checkBoxUseSSStyle.Checked Then
                     argListStyle.Add(If(colorStr <> "#ffffff", "/color:" & colorStr, ""))
                 ElseIf checkBoxUseSSStyle.Checked Then
                     Dim c As String = ""
@@ -434,9 +436,8 @@ Public Partial Class EditFont
                 If checkBoxFontUnderline.Checked Then
                     argListStyle.Add("/underline")
                 End If
-                ' VB does not treat backslash as an escape, so this literal holds two backslashes.
-                ' /align is left out only when alignStr matches it exactly.
-                If alignStr <> "{\\an2}" Then
+                ' /align is left out only when alignStr is the bottom-centre tag exactly.
+                If alignStr <> "{\an2}" Then
                     argListStyle.Add("/align:" & alignStr)
                 End If
                 ' 22 is the designer and reset default, so only other sizes are passed on.

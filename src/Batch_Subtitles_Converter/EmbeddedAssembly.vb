@@ -109,9 +109,14 @@ Public Class EmbeddedAssembly
         End If
         Dim assm As [Assembly] = Nothing
 
-        ' Throws before any file is written if the bytes cannot be loaded; the result is replaced
-        ' by the file load below.
-        assm = [Assembly].Load(embeddedResourceBytes)
+        ' As in the other overload, a failed in-memory load (a mixed-mode assembly) goes on to the
+        ' temp-file path below, and a successful one returns here.
+        Try
+            assm = [Assembly].Load(embeddedResourceBytes)
+            dic.Add(assm.FullName, assm)
+            Return
+        Catch ex As Exception
+        End Try
 
         ' Loading from %Temp% directory ( in case mixed mode Assembly ) 
         Dim isSameVersion As Boolean = False
@@ -135,8 +140,6 @@ Public Class EmbeddedAssembly
         End Using
 
         If isSameVersion = False Then
-            ' Unlike the other overload, this one always loads from the temp file, even when the
-            ' in-memory load succeeded.
             [IO].File.WriteAllBytes(filePath, embeddedResourceBytes)
         End If
 

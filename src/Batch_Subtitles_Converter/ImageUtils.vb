@@ -7,14 +7,12 @@ Module ImageUtils
     Public Function BytesToIcon(ByVal ImgBytes() As Byte) As Icon
         ' Any decoding or conversion failure returns Nothing.
         Try
-            Dim Img As Image
-            Using ms As New System.IO.MemoryStream(ImgBytes)
-                Img = Image.FromStream(ms)
-            End Using
-            Dim bmp As New Bitmap(Img)
-            Dim hIcon As IntPtr = bmp.GetHicon()
+            ' The stream stays open while the image is read into the bitmap.
+            Using ms As New System.IO.MemoryStream(ImgBytes), Img As Image = Image.FromStream(ms), bmp As New Bitmap(Img)
+                Dim hIcon As IntPtr = bmp.GetHicon()
 
-            Return Icon.FromHandle(hIcon)
+                Return Icon.FromHandle(hIcon)
+            End Using
         Catch
             Return Nothing
         End Try
@@ -37,7 +35,7 @@ Module ImageUtils
             Dim ms As MemoryStream = New MemoryStream()
             ' RawFormat keeps the image's original encoding.
             Img.Save(ms, Img.RawFormat)
-            data = ms.GetBuffer
+            data = ms.ToArray
         End If
         Return data
     End Function
@@ -47,7 +45,7 @@ Module ImageUtils
         If Img IsNot Nothing Then
             Dim ms As MemoryStream = New MemoryStream()
             Img.Save(ms, ImgFormat)
-            data = ms.GetBuffer
+            data = ms.ToArray
         End If
         Return data
     End Function
@@ -59,7 +57,7 @@ Module ImageUtils
             ' not in its original format.
             Dim ms As MemoryStream = New MemoryStream()
             Bmp.Save(ms, ImageFormat.Png)
-            data = ms.GetBuffer
+            data = ms.ToArray
         End If
         Return data
     End Function
@@ -69,7 +67,7 @@ Module ImageUtils
         If Bmp IsNot Nothing Then
             Dim ms As MemoryStream = New MemoryStream()
             Bmp.Save(ms, ImgFormat)
-            data = ms.GetBuffer
+            data = ms.ToArray
         End If
         Return data
     End Function
@@ -82,9 +80,10 @@ Module ImageUtils
             Try
                 Dim bmp As Image = Img
                 Using target As New Bitmap(bmp)
-                    ' Resolution is only changed when at least one value is non-zero.
+                    ' Resolution is only changed when at least one value is non-zero; a value left
+                    ' out keeps the source's resolution on that axis.
                     If xDpi <> Nothing Or yDpi <> Nothing Then
-                        target.SetResolution(xDpi, yDpi)
+                        target.SetResolution(If(xDpi <> Nothing, xDpi, target.HorizontalResolution), If(yDpi <> Nothing, yDpi, target.VerticalResolution))
                     End If
                     Dim hIcon As IntPtr = target.GetHicon()
 

@@ -20,7 +20,7 @@ Public Class ListViewTheme
 
     Public Shared Sub SetTheme(ByVal listctrl As Object)
         Try
-            Dim _osvers As Double = Val(My.Computer.Info.OSVersion.Substring(0, 1))
+            Dim _osvers As Double = Val(My.Computer.Info.OSVersion.Split("."c)(0))
             If _osvers >= 6 Then 'Vista
                 SetWindowTheme(listctrl.Handle, "explorer", Nothing)
                 SendMessage(listctrl.Handle, LVM_SETEXTENDEDLISTVIEWSTYLE, _

@@ -11,11 +11,11 @@ Partial Public Class MainForm
     ''' Filter pattern for the file dialog. It must list the same extensions as SubtitleFormatArray,
     ''' so add or remove a format in both.
     ''' </summary>
-    Public Shared SubtitleFormat As String = "*.c;*.890;*.aqt;*.asc;*.ass;*.ats;*.cac;*.cap;*.caption;*.cin;*.cip;*.crk;*.csv;*.detx;*.dfxp;*.dost;*.edl;*.fcpxml;*.flc;*.gst;*.html;*.imtpro;*.itt;*.json;*.lrc;*.mks;*.mkv;*.mpl;*.pac;*.pjs;*.pst;*.rt;*.rtf;*.sbv;*.scc;*.sif;*.smi;*.son;*.spt;*.srt;*.ssa;*.sst;*.stl;*.stp;*.sub;*.subtitle;*.sup;*.tek;*.titl;*.tmx;*.trs;*.tts;*.ttxt;*.txt;*.ult;*uld;*.usf;*.utx;*.vtt;*.wsb;*.wsrt;*.xif;*.xml;*.xsubtitle;*.zeg"
+    Public Shared SubtitleFormat As String = "*.c;*.890;*.aqt;*.asc;*.ass;*.ats;*.cac;*.cap;*.caption;*.cin;*.cip;*.crk;*.csv;*.detx;*.dfxp;*.dost;*.edl;*.fcpxml;*.flc;*.gst;*.html;*.imtpro;*.itt;*.json;*.lrc;*.mks;*.mkv;*.mpl;*.pac;*.pjs;*.pst;*.rt;*.rtf;*.sbv;*.scc;*.sif;*.smi;*.son;*.spt;*.srt;*.ssa;*.sst;*.stl;*.stp;*.sub;*.subtitle;*.sup;*.tek;*.titl;*.tmx;*.trs;*.tts;*.ttxt;*.txt;*.ult;*.uld;*.usf;*.utx;*.vtt;*.wsb;*.wsrt;*.xif;*.xml;*.xsubtitle;*.zeg"
     ''' <summary>
     ''' Extension list compared against file names, as opposed to the dialog pattern above.
     ''' </summary>
-    Public Shared SubtitleFormatArray() As String = {".c", ".890", ".aqt", ".asc", ".ass", ".ats", ".cac", ".cap", ".caption", ".cin", ".cip", ".crk", ".csv", ".detx", ".dfxp", ".dost", ".edl", ".fcpxml", ".flc", ".gst", ".html", ".imtpro", ".itt", ".json", ".lrc", ".mks", ".mkv", ".mpl", ".pac", ".pjs", ".pst", ".rt", ".rtf", ".sbv", ".scc", ".sif", ".smi", ".son", ".spt", ".srt", ".ssa", ".sst", ".stl", ".stp", ".sub", ".subtitle", ".sup", ".tek", ".titl", ".tmx", ".trs", ".tts", ".ttxt", ".txt", ".ult", "*uld", ".usf", ".utx", ".vtt", ".wsb", ".wsrt", ".xif", ".xml", ".xsubtitle", ".zeg"}
+    Public Shared SubtitleFormatArray() As String = {".c", ".890", ".aqt", ".asc", ".ass", ".ats", ".cac", ".cap", ".caption", ".cin", ".cip", ".crk", ".csv", ".detx", ".dfxp", ".dost", ".edl", ".fcpxml", ".flc", ".gst", ".html", ".imtpro", ".itt", ".json", ".lrc", ".mks", ".mkv", ".mpl", ".pac", ".pjs", ".pst", ".rt", ".rtf", ".sbv", ".scc", ".sif", ".smi", ".son", ".spt", ".srt", ".ssa", ".sst", ".stl", ".stp", ".sub", ".subtitle", ".sup", ".tek", ".titl", ".tmx", ".trs", ".tts", ".ttxt", ".txt", ".ult", ".uld", ".usf", ".utx", ".vtt", ".wsb", ".wsrt", ".xif", ".xml", ".xsubtitle", ".zeg"}
     ''' <summary>
     ''' Starts as the full format list. LoadSettings replaces it only when the ini holds a non-blank
     ''' "Whitelist" value.
@@ -42,9 +42,9 @@ Partial Public Class MainForm
     Private Sub GetNameDll()
         Try
             ' The dll name comes from the executable name, so BatchSubtitlesConverter.exe looks
-            ' for BatchSubtitlesConverter.dll. The path is relative, so it resolves against the
-            ' current working directory rather than the executable folder.
-            If Not File.Exists(IO.Path.GetFileNameWithoutExtension(Application.ExecutablePath) & ".dll") Then
+            ' for BatchSubtitlesConverter.dll in the executable's folder, whatever the working
+            ' directory is.
+            If Not File.Exists(IO.Path.ChangeExtension(Application.ExecutablePath, ".dll")) Then
                 ListBoxLogger.Items.Add("Failed to start BatchSubtitlesConverter!")
                 MessageBox.Show("Failed to Start BatchSubtitlesConverter!" & vbNewLine & "Please try to Re-download BatchSubtitlesConverter!", "Fatal Error!", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                 Close()
@@ -53,7 +53,7 @@ Partial Public Class MainForm
             Dim CRCChecksum As New Crc32Checksum()
             ' CRC32 of the whole dll as hex. It is lowercased before comparing with the fixed
             ' lowercase value, so any changed byte fails startup.
-            If CRCChecksum.ComputeChecksumStr(File.ReadAllBytes(IO.Path.GetFileNameWithoutExtension(Application.ExecutablePath) & ".dll")).ToLower() <> "ab7156a5" Then
+            If CRCChecksum.ComputeChecksumStr(File.ReadAllBytes(IO.Path.ChangeExtension(Application.ExecutablePath, ".dll"))).ToLower() <> "ab7156a5" Then
                 ListBoxLogger.Items.Add("Failed to Start BatchSubtitlesConverter!")
                 MessageBox.Show("Failed to Start BatchSubtitlesConverter!" & vbNewLine & "Please try to Re-download BatchSubtitlesConverter!", "Fatal Error!", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                 Close()

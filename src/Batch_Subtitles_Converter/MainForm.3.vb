@@ -344,7 +344,7 @@ Partial Public Class MainForm
             If System.IO.File.Exists(item) Then
                 ' Add one file - make sure to check for duplicate items.
                 If Not FindExactStringInListViewTag(item, ListViewFiles) Then
-                    For Each whitelistExtension In WhitelistFormat.Split(";"c)
+                    For Each whitelistExtension In WhitelistFormat.Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)
                         If m_Cancel Then
                             Exit For
                         End If
@@ -379,6 +379,8 @@ Partial Public Class MainForm
                             LabelProgress.Text = String.Format(("Progress ( {0} / {1} )"), _
                                                                CurrentListViewIndex, _
                                                                ListViewFiles.Items.Count)
+                            ' One matching entry is enough; the file is listed once.
+                            Exit For
                         End If
                     Next
                 End If

@@ -52,7 +52,7 @@ Partial Public Class MainForm
         End If
 
         ' Each file is worth 1000 steps. With 4 files Maximum is 4000, and after the file at index
-        ' 2 Value becomes 2000, shown as "50%".
+        ' 1 Value becomes 2000, shown as "50%".
         ProgressBarValue.Maximum = ListViewFiles.Items.Count * 1000
 
         ConvertedFilesCount = 0
@@ -118,12 +118,11 @@ Partial Public Class MainForm
             Catch exp As Exception
                 ' A failing file shows its exception message and is not counted; the loop goes on
                 ' with the next file.
-                ListViewFiles.Items(CurrentListViewIndex).SubItems(1).Text = String.Format(exp.Message)
+                ListViewFiles.Items(CurrentListViewIndex).SubItems(1).Text = exp.Message
             End Try
 
-            ' Value is set from the index of the file just finished, not index + 1, and is only
-            ' raised to Maximum once the loop ends.
-            ProgressBarValue.Value = CurrentListViewIndex * 1000
+            ' Value counts the files finished so far, the one just done included.
+            ProgressBarValue.Value = (CurrentListViewIndex + 1) * 1000
             LabelPercent.Text = Format(ProgressBarValue.Value / ProgressBarValue.Maximum, "#0%")
             Application.DoEvents()
         Next

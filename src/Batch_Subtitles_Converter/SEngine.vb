@@ -41,26 +41,26 @@ Module SEngine
         Dim Alignmentreturn As String = String.Empty
         Select Case _Alignment
             Case Drawing.ContentAlignment.BottomLeft
-                Alignmentreturn = "{\\an1}"
+                Alignmentreturn = "{\an1}"
             Case Drawing.ContentAlignment.BottomCenter
-                Alignmentreturn = "{\\an2}"
+                Alignmentreturn = "{\an2}"
             Case Drawing.ContentAlignment.BottomRight
-                Alignmentreturn = "{\\an3}"
+                Alignmentreturn = "{\an3}"
             Case Drawing.ContentAlignment.MiddleLeft
-                Alignmentreturn = "{\\an4}"
+                Alignmentreturn = "{\an4}"
             Case Drawing.ContentAlignment.MiddleCenter
-                Alignmentreturn = "{\\an5}"
+                Alignmentreturn = "{\an5}"
             Case Drawing.ContentAlignment.MiddleRight
-                Alignmentreturn = "{\\an6}"
+                Alignmentreturn = "{\an6}"
             Case Drawing.ContentAlignment.TopLeft
-                Alignmentreturn = "{\\an7}"
+                Alignmentreturn = "{\an7}"
             Case Drawing.ContentAlignment.TopCenter
-                Alignmentreturn = "{\\an8}"
+                Alignmentreturn = "{\an8}"
             Case Drawing.ContentAlignment.TopRight
-                Alignmentreturn = "{\\an9}"
+                Alignmentreturn = "{\an9}"
             ' Any value not listed falls back to bottom centre, the same tag as BottomCenter.
             Case Else
-                Alignmentreturn = "{\\an2}"
+                Alignmentreturn = "{\an2}"
         End Select
         Return Alignmentreturn
     End Function

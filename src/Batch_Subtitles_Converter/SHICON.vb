@@ -20,7 +20,7 @@ Public Class SHICON
             Dim nflags As UInteger
 
             Dim shfi As New SHFILEINFO()
-            If imgList.ImageSize.Height >= 16 Then
+            If imgList.ImageSize.Height <= 16 Then
                 ' SHGFI_ICON makes the shell fill hIcon. SHGFI_LARGEICON is zero, so a large icon
                 ' is simply the absence of SHGFI_SMALLICON.
                 nflags = WIN32_UNICODE.SHGFI_ICON Or WIN32_UNICODE.SHGFI_SMALLICON
@@ -35,6 +35,7 @@ Public Class SHICON
             Dim icn As Icon = Icon.FromHandle(shfi.hIcon)
             Dim bmap As Bitmap = GetBitmap(icn)
             Dim bt() As Byte = ImageToBytes(bmap, ImageFormat.Png)
+            bmap.Dispose()
 
             ' The key is taken from the PNG bytes rather than from the path, which is what lets
             ' duplicate icons be detected.
@@ -45,6 +46,8 @@ Public Class SHICON
             If imgList.Images.ContainsKey(checksum) = False Then
                 imgList.Images.Add(checksum, icn)
             End If
+            ' The image list keeps its own copy, so the shell's icon handle is released here.
+            WIN32_UNICODE.DestroyIcon(shfi.hIcon)
             Return checksum
 
         Catch
@@ -89,7 +92,7 @@ Public Class SHICON
             Dim ms As New System.IO.MemoryStream
             Bmp.Save(ms, ImgFormat)
 
-            btImg = ms.GetBuffer
+            btImg = ms.ToArray
         End If
 
         Return btImg
@@ -126,6 +129,10 @@ Public Class SHICON
 
         <DllImport("shell32.dll")> _
         Public Shared Function SHGetFileInfoW(<[In](), MarshalAs(UnmanagedType.LPWStr)> ByVal pszPath As String, ByVal dwFileAttributes As UInteger, ByRef psfi As SHFILEINFO, ByVal cbFileInfo As UInteger, ByVal uFlags As UInteger) As UInteger
+        End Function
+
+        <DllImport("user32.dll")> _
+        Public Shared Function DestroyIcon(ByVal hIcon As IntPtr) As Boolean
         End Function
     End Class
     Private nIndex As Integer = -1

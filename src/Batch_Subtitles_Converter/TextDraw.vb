@@ -89,6 +89,8 @@ Public NotInheritable Class TextDraw
         Dim pointCountToUse As Integer
 
         Dim pts() As PointF = path.PathPoints.Clone
+        path.Dispose()
+        sf.Dispose()
         Dim startPos As Integer = pts.Length - 42
         If startPos < 0 Then
             startPos = 0
@@ -131,6 +133,8 @@ Public NotInheritable Class TextDraw
         Dim minY As Single = 0
 
         Dim pts() As PointF = path.PathPoints.Clone
+        path.Dispose()
+        sf.Dispose()
         Dim startPos As Integer = pts.Length - 80
         If startPos < 0 Then
             startPos = 0

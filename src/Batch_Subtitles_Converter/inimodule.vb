@@ -97,7 +97,7 @@ Module INIModule
             ElseIf Not IO.File.Exists(INIPath) Then
                 My.Computer.FileSystem.WriteAllText(INIPath, "[" & SectionName & "]", False, System.Text.Encoding.Unicode)
             End If
-        Catch ex As Exception
+        Catch ex As Exception When INIPath <> "" ' the missing-path error above goes out as it is
             OpenError(INIErrors.INI_ECreate)
         End Try
 
@@ -112,7 +112,7 @@ Module INIModule
             ElseIf Not IO.File.Exists(INIPath) Then
                 My.Computer.FileSystem.WriteAllText(INIPath, "[" & SectionName & "]", False, System.Text.Encoding.Unicode)
             End If
-        Catch ex As Exception
+        Catch ex As Exception When INIPath <> "" ' the missing-path error above goes out as it is
             OpenError(INIErrors.INI_ECreate)
         End Try
 
