@@ -355,27 +355,27 @@ Public Class EditFont
         Dim path As String = My.Application.Info.DirectoryPath & "\BatchSubtitlesConverter.ini"
 
         section = "FontStyle"
-        INIClass.INIWrite_Ansi(path, section, "Name", comboBoxFontName.Text)
-        INIClass.INIWrite_Ansi(path, section, "Size", numericUpDownFontSize.Value.ToString())
-        INIClass.INIWrite_Ansi(path, section, "Color", colorStr)
-        INIClass.INIWrite_Ansi(path, section, "Bold", checkBoxFontBold.Checked)
-        INIClass.INIWrite_Ansi(path, section, "Italic", checkBoxFontItalic.Checked)
-        INIClass.INIWrite_Ansi(path, section, "Underline", checkBoxFontUnderline.Checked)
-        INIClass.INIWrite_Ansi(path, section, "Alignment", GetCheckedRadioBtn())
-        INIClass.INIWrite_Ansi(path, section, "RemoveStyles", checkBoxRemoveAllEffects.Checked)
-        INIClass.INIWrite_Ansi(path, section, "RemoveStylesBeforeApply", checkBoxRemoveAllEffectsThenApply.Checked)
-        INIClass.INIWrite_Ansi(path, section, "PreviewColor", SEngine.ColorToHex(panelPreviewColor.BackColor))
-        INIClass.INIWrite_Ansi(path, section, "PreviewColor", SEngine.ColorToHex(panelPreviewColor.BackColor))
-        INIClass.INIWrite_Ansi(path, section, "PreviewColorEnabled", checkBoxPreviewColor.Checked)
+        INIModule.INIWrite_Ansi(path, section, "Name", comboBoxFontName.Text)
+        INIModule.INIWrite_Ansi(path, section, "Size", numericUpDownFontSize.Value.ToString())
+        INIModule.INIWrite_Ansi(path, section, "Color", colorStr)
+        INIModule.INIWrite_Ansi(path, section, "Bold", checkBoxFontBold.Checked)
+        INIModule.INIWrite_Ansi(path, section, "Italic", checkBoxFontItalic.Checked)
+        INIModule.INIWrite_Ansi(path, section, "Underline", checkBoxFontUnderline.Checked)
+        INIModule.INIWrite_Ansi(path, section, "Alignment", GetCheckedRadioBtn())
+        INIModule.INIWrite_Ansi(path, section, "RemoveStyles", checkBoxRemoveAllEffects.Checked)
+        INIModule.INIWrite_Ansi(path, section, "RemoveStylesBeforeApply", checkBoxRemoveAllEffectsThenApply.Checked)
+        INIModule.INIWrite_Ansi(path, section, "PreviewColor", SEngine.ColorToHex(panelPreviewColor.BackColor))
+        INIModule.INIWrite_Ansi(path, section, "PreviewColor", SEngine.ColorToHex(panelPreviewColor.BackColor))
+        INIModule.INIWrite_Ansi(path, section, "PreviewColorEnabled", checkBoxPreviewColor.Checked)
 
         section = "ASS\SSA-Style"
-        INIClass.INIWrite_Ansi(path, section, "UseStyle", checkBoxUseSSStyle.Checked)
-        INIClass.INIWrite_Ansi(path, section, "PrimaryColor", SEngine.ColorToHex(panelPrimaryColorSubStation.BackColor))
-        INIClass.INIWrite_Ansi(path, section, "SecondaryColor", SEngine.ColorToHex(panelSecondaryColor.BackColor))
-        INIClass.INIWrite_Ansi(path, section, "OutlineColor", SEngine.ColorToHex(panelOutlineColor.BackColor))
-        INIClass.INIWrite_Ansi(path, section, "ShadowColor", SEngine.ColorToHex(panelBackColor.BackColor))
-        INIClass.INIWrite_Ansi(path, section, "Outline", numericUpDownOutline.Value)
-        INIClass.INIWrite_Ansi(path, section, "Shadow", numericUpDownShadowWidth.Value)
+        INIModule.INIWrite_Ansi(path, section, "UseStyle", checkBoxUseSSStyle.Checked)
+        INIModule.INIWrite_Ansi(path, section, "PrimaryColor", SEngine.ColorToHex(panelPrimaryColorSubStation.BackColor))
+        INIModule.INIWrite_Ansi(path, section, "SecondaryColor", SEngine.ColorToHex(panelSecondaryColor.BackColor))
+        INIModule.INIWrite_Ansi(path, section, "OutlineColor", SEngine.ColorToHex(panelOutlineColor.BackColor))
+        INIModule.INIWrite_Ansi(path, section, "ShadowColor", SEngine.ColorToHex(panelBackColor.BackColor))
+        INIModule.INIWrite_Ansi(path, section, "Outline", numericUpDownOutline.Value)
+        INIModule.INIWrite_Ansi(path, section, "Shadow", numericUpDownShadowWidth.Value)
 
         'Custom colors
         Dim ss As New StringBuilder
@@ -388,7 +388,7 @@ Public Class EditFont
         Next
         ' Custom colours are stored under FontStyle, not under the ASS\SSA section. LoadSettings
         ' reads them from there.
-        INIClass.INIWrite_Ansi(path, "FontStyle", "CustomColors", ss.ToString())
+        INIModule.INIWrite_Ansi(path, "FontStyle", "CustomColors", ss.ToString())
 
     End Sub
 
@@ -432,17 +432,17 @@ Public Class EditFont
         If Not IO.File.Exists(path) Then Exit Sub
 
         section = "FontStyle"
-        Dim FontName As String = INIClass.INIRead(path, section, "Name")
-        Dim FontSize As String = INIClass.INIRead(path, section, "Size")
-        Dim FontColor As String = INIClass.INIRead(path, section, "Color")
-        Dim FontBold As String = INIClass.INIRead(path, section, "Bold")
-        Dim FontItalic As String = INIClass.INIRead(path, section, "Italic")
-        Dim FontUnderline As String = INIClass.INIRead(path, section, "Underline")
-        Dim FontAlignment As String = INIClass.INIRead(path, section, "Alignment")
-        Dim RemoveStyles As String = INIClass.INIRead(path, section, "RemoveStyles")
-        Dim RemoveStylesb4apply As String = INIClass.INIRead(path, section, "RemoveStylesBeforeApply")
-        Dim PreviewColor As String = INIClass.INIRead(path, section, "PreviewColor")
-        Dim PreviewColorEnabled As String = INIClass.INIRead(path, section, "PreviewColorEnabled")
+        Dim FontName As String = INIModule.INIRead(path, section, "Name")
+        Dim FontSize As String = INIModule.INIRead(path, section, "Size")
+        Dim FontColor As String = INIModule.INIRead(path, section, "Color")
+        Dim FontBold As String = INIModule.INIRead(path, section, "Bold")
+        Dim FontItalic As String = INIModule.INIRead(path, section, "Italic")
+        Dim FontUnderline As String = INIModule.INIRead(path, section, "Underline")
+        Dim FontAlignment As String = INIModule.INIRead(path, section, "Alignment")
+        Dim RemoveStyles As String = INIModule.INIRead(path, section, "RemoveStyles")
+        Dim RemoveStylesb4apply As String = INIModule.INIRead(path, section, "RemoveStylesBeforeApply")
+        Dim PreviewColor As String = INIModule.INIRead(path, section, "PreviewColor")
+        Dim PreviewColorEnabled As String = INIModule.INIRead(path, section, "PreviewColorEnabled")
 
         comboBoxFontName.Text = If(FontName <> "", FontName, "Arial")
         ' Text that is not numeric, e.g. "abc", falls back to 22.
@@ -465,16 +465,16 @@ Public Class EditFont
 
         section = "ASS\SSA-Style"
 
-        Dim UsStyle As String = INIClass.INIRead(path, section, "UseStyle")
-        Dim PrmyColor As String = INIClass.INIRead(path, section, "PrimaryColor")
-        Dim Secndclr As String = INIClass.INIRead(path, section, "SecondaryColor")
-        Dim OutLineclr As String = INIClass.INIRead(path, section, "OutlineColor")
-        Dim ShadowClr As String = INIClass.INIRead(path, section, "ShadowColor")
-        Dim Oultine As String = INIClass.INIRead(path, section, "Outline")
-        Dim Shwadow As String = INIClass.INIRead(path, section, "Shadow")
-        Dim MarginL As String = INIClass.INIRead(path, section, "MarginLeft")
-        Dim MarginR As String = INIClass.INIRead(path, section, "MarginRight")
-        Dim MarginV As String = INIClass.INIRead(path, section, "MarginVertical")
+        Dim UsStyle As String = INIModule.INIRead(path, section, "UseStyle")
+        Dim PrmyColor As String = INIModule.INIRead(path, section, "PrimaryColor")
+        Dim Secndclr As String = INIModule.INIRead(path, section, "SecondaryColor")
+        Dim OutLineclr As String = INIModule.INIRead(path, section, "OutlineColor")
+        Dim ShadowClr As String = INIModule.INIRead(path, section, "ShadowColor")
+        Dim Oultine As String = INIModule.INIRead(path, section, "Outline")
+        Dim Shwadow As String = INIModule.INIRead(path, section, "Shadow")
+        Dim MarginL As String = INIModule.INIRead(path, section, "MarginLeft")
+        Dim MarginR As String = INIModule.INIRead(path, section, "MarginRight")
+        Dim MarginV As String = INIModule.INIRead(path, section, "MarginVertical")
 
         checkBoxUseSSStyle.Checked = If(UsStyle.Trim.ToLower = "true", True, False)
         panelPrimaryColorSubStation.BackColor = If(PrmyColor <> "", SEngine.HexColorToRbgColor(PrmyColor), Color.White)
@@ -484,7 +484,7 @@ Public Class EditFont
         numericUpDownOutline.Value = If(Oultine <> "" AndAlso IsNumeric(Oultine), CDec(Oultine), 2)
         numericUpDownShadowWidth.Value = If(Shwadow <> "" AndAlso IsNumeric(Shwadow), CDec(Shwadow), 1)
 
-        Dim ColorCodes As String = INIClass.INIRead(path, "FontStyle", "CustomColors")
+        Dim ColorCodes As String = INIModule.INIRead(path, "FontStyle", "CustomColors")
         If ColorCodes.Trim <> "" Then
             ' There are 17 slots (indexes 0 to 16), so the empty 17th piece after the final ';'
             ' fits and becomes Val("") = 0. A longer list would run past the array, and On Error

@@ -614,13 +614,7 @@ Public Class Main
             Timer_Animate.Enabled = True
             Me.Enabled = True
         End If
-        If Val(My.Computer.Info.OSVersion.Split("."c)(0)) >= 6 Then
-            Try
-                TreeListViewUXTheme.SetWindowTheme(Me.ListView_Files.Handle, "explorer", Nothing)
-                TreeListViewUXTheme.SendMessage(Me.ListView_Files.Handle, 4150, 65536, 65536)
-            Catch ex As Exception
-            End Try
-        End If
+        ListViewTheme.SetTheme(Me.ListView_Files)
         Try
             ' Index 9 is "Advanced Sub Station Alpha (*.ass)", the same default LoadSettings falls
             ' back to. Saved settings loaded next replace it.
@@ -1049,12 +1043,12 @@ Public Class Main
         If Not File.Exists(ISF) Then
             Exit Sub
         End If
-        Dim Output_Format As String = INIClass.INIRead(ISF, SectionStr, "Format")
-        Dim Output_Encoding As String = INIClass.INIRead(ISF, SectionStr, "Encoding")
-        Dim SetFPS As String = INIClass.INIRead(ISF, SectionStr, "FPS")
-        Dim SetToFPS As String = INIClass.INIRead(ISF, SectionStr, "ToFPS")
-        Dim SearchSubFolders As String = INIClass.INIRead(ISF, SectionStr, "SearchSubFolders")
-        Dim Overwrite As String = INIClass.INIRead(ISF, SectionStr, "OverwriteSubs")
+        Dim Output_Format As String = INIModule.INIRead(ISF, SectionStr, "Format")
+        Dim Output_Encoding As String = INIModule.INIRead(ISF, SectionStr, "Encoding")
+        Dim SetFPS As String = INIModule.INIRead(ISF, SectionStr, "FPS")
+        Dim SetToFPS As String = INIModule.INIRead(ISF, SectionStr, "ToFPS")
+        Dim SearchSubFolders As String = INIModule.INIRead(ISF, SectionStr, "SearchSubFolders")
+        Dim Overwrite As String = INIModule.INIRead(ISF, SectionStr, "OverwriteSubs")
         C_Format.Text = If(Output_Format <> "", Output_Format, "Advanced Sub Station Alpha (*.ass)")
         C_Encoding.Text = If(Output_Encoding <> "", Output_Encoding, "")
         C_FromFPS.Text = If(SetFPS <> "", SetFPS, "")
@@ -1069,12 +1063,12 @@ Public Class Main
         On Error Resume Next
         Dim ISF As String, SectionStr As String = "BatchSubtitlesConverter"
         ISF = My.Application.Info.DirectoryPath & "\BatchSubtitlesConverter.ini"
-        INIClass.INIWrite_Ansi(ISF, SectionStr, "Format", C_Format.Text)
-        INIClass.INIWrite_Ansi(ISF, SectionStr, "Encoding", C_Encoding.Text)
-        INIClass.INIWrite_Ansi(ISF, SectionStr, "FPS", C_FromFPS.Text)
-        INIClass.INIWrite_Ansi(ISF, SectionStr, "ToFPS", C_ToFPS.Text)
-        INIClass.INIWrite_Ansi(ISF, SectionStr, "SearchSubFolders", L_IncludeSubfolders.Checked)
-        INIClass.INIWrite_Ansi(ISF, SectionStr, "OverwriteSubs", L_Overwrite.Checked)
+        INIModule.INIWrite_Ansi(ISF, SectionStr, "Format", C_Format.Text)
+        INIModule.INIWrite_Ansi(ISF, SectionStr, "Encoding", C_Encoding.Text)
+        INIModule.INIWrite_Ansi(ISF, SectionStr, "FPS", C_FromFPS.Text)
+        INIModule.INIWrite_Ansi(ISF, SectionStr, "ToFPS", C_ToFPS.Text)
+        INIModule.INIWrite_Ansi(ISF, SectionStr, "SearchSubFolders", L_IncludeSubfolders.Checked)
+        INIModule.INIWrite_Ansi(ISF, SectionStr, "OverwriteSubs", L_Overwrite.Checked)
     End Sub
 
     Public Function MousePositionOutsideOfForm() As Boolean
