@@ -78,38 +78,37 @@ Public Class EditFont
             sf.Alignment = StringAlignment.Near
             sf.LineAlignment = StringAlignment.Near
 
-            Dim st As StringFormat = sf
             Dim gp As New Drawing2D.GraphicsPath
-            Dim flgVertical As Boolean = False
+            Dim newLine As Boolean = False
             Dim sb As New StringBuilder
             sb.Append(sampleText)
             ' Width and height are measured with the bold flag, since bold text is wider, plus a
             ' 1-pixel margin.
-            Dim btmWidth As Single = TextDraw.MeasureTextWidth(ff, sb.ToString, checkBoxFontBold.Checked) + 1
-            Dim btmHeight As Single = TextDraw.MeasureTextHeight(ff, sb.ToString, checkBoxFontBold.Checked) + 1
+            Dim textWidth As Single = TextDraw.MeasureTextWidth(ff, sb.ToString, checkBoxFontBold.Checked) + 1
+            Dim textHeight As Single = TextDraw.MeasureTextHeight(ff, sb.ToString, checkBoxFontBold.Checked) + 1
             Dim x1 As Single = 0
             ' Horizontal placement uses a 5-pixel left shift. For a 310-pixel-wide box and
-            ' btmWidth 101, right alignment gives 310-101-5 = 204, and centre gives (310-101)/2-5
+            ' textWidth 101, right alignment gives 310-101-5 = 204, and centre gives (310-101)/2-5
             ' = 99.5.
             If radioButtonTopLeft.Checked OrElse radioButtonMiddleLeft.Checked OrElse radioButtonBottomLeft.Checked Then
                 x1 = -5
             ElseIf radioButtonTopRight.Checked OrElse radioButtonMiddleRight.Checked OrElse radioButtonBottomRight.Checked Then
-                x1 = m_bm.Width - btmWidth - 5
+                x1 = m_bm.Width - textWidth - 5
             Else
-                x1 = (m_bm.Width - btmWidth) / 2 - 5
+                x1 = (m_bm.Width - textWidth) / 2 - 5
             End If
             ' Top and bottom positions keep a 2-pixel margin from the edges.
             Dim y1 As Single = 2
             If radioButtonTopLeft.Checked OrElse radioButtonTopCenter.Checked OrElse radioButtonTopRight.Checked Then
                 y1 = 2
             ElseIf radioButtonMiddleLeft.Checked OrElse radioButtonMiddleCenter.Checked OrElse radioButtonMiddleRight.Checked Then
-                y1 = (m_bm.Height - btmHeight) / 2
+                y1 = (m_bm.Height - textHeight) / 2
             Else
-                y1 = m_bm.Height - btmHeight - 2
+                y1 = m_bm.Height - textHeight - 2
             End If
-            Dim txtStartPoint As Integer = 0
-            Dim txtEndpoint As Integer = -1
-            TextDraw.DrawText(ff, st, gp, sb, checkBoxFontItalic.Checked, checkBoxFontBold.Checked, checkBoxFontUnderline.Checked, x1, y1, flgVertical, txtStartPoint, txtEndpoint)
+            Dim leftMargin As Integer = 0
+            Dim pathPointsStart As Integer = -1
+            TextDraw.DrawText(ff, sf, gp, sb, checkBoxFontItalic.Checked, checkBoxFontBold.Checked, checkBoxFontUnderline.Checked, x1, y1, newLine, leftMargin, pathPointsStart)
             If checkBoxUseSSStyle.Checked Then
                 Dim borderWidth As Integer = numericUpDownOutline.Value
                 ' The shadow is a stack of translucent copies (alpha 200), one per shadow unit,
@@ -121,8 +120,8 @@ Public Class EditFont
                         Dim gp2 As New Drawing2D.GraphicsPath
                         sb = New StringBuilder
                         sb.Append(sampleText)
-                        Dim g_endpoint As Integer = -1
-                        TextDraw.DrawText(ff, st, gp2, sb, checkBoxFontItalic.Checked, checkBoxFontBold.Checked, checkBoxFontUnderline.Checked, x1 + i + borderWidth, y1 + i + borderWidth, flgVertical, txtStartPoint, g_endpoint)
+                        Dim shadowPathPointsStart As Integer = -1
+                        TextDraw.DrawText(ff, sf, gp2, sb, checkBoxFontItalic.Checked, checkBoxFontBold.Checked, checkBoxFontUnderline.Checked, x1 + i + borderWidth, y1 + i + borderWidth, newLine, leftMargin, shadowPathPointsStart)
                         g.FillPath(New SolidBrush(Color.FromArgb(200, panelBackColor.BackColor)), gp2)
                     Next
                 End If
@@ -236,47 +235,47 @@ Public Class EditFont
     End Sub
 
     Private Sub radioButtonTopLeft_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radioButtonTopLeft.CheckedChanged
-        alignStr = SEngine.SetAlignment(ContentAlignment.TopLeft)
+        alignStr = SEngine.GetAlignmentTag(ContentAlignment.TopLeft)
         GeneratePreviewReal()
     End Sub
 
     Private Sub radioButtonTopCenter_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radioButtonTopCenter.CheckedChanged
-        alignStr = SEngine.SetAlignment(ContentAlignment.TopCenter)
+        alignStr = SEngine.GetAlignmentTag(ContentAlignment.TopCenter)
         GeneratePreviewReal()
     End Sub
 
     Private Sub radioButtonTopRight_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radioButtonTopRight.CheckedChanged
-        alignStr = SEngine.SetAlignment(ContentAlignment.TopRight)
+        alignStr = SEngine.GetAlignmentTag(ContentAlignment.TopRight)
         GeneratePreviewReal()
     End Sub
 
     Private Sub radioButtonMiddleLeft_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radioButtonMiddleLeft.CheckedChanged
-        alignStr = SEngine.SetAlignment(ContentAlignment.MiddleLeft)
+        alignStr = SEngine.GetAlignmentTag(ContentAlignment.MiddleLeft)
         GeneratePreviewReal()
     End Sub
 
     Private Sub radioButtonMiddleCenter_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radioButtonMiddleCenter.CheckedChanged
-        alignStr = SEngine.SetAlignment(ContentAlignment.MiddleCenter)
+        alignStr = SEngine.GetAlignmentTag(ContentAlignment.MiddleCenter)
         GeneratePreviewReal()
     End Sub
 
     Private Sub radioButtonMiddleRight_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radioButtonMiddleRight.CheckedChanged
-        alignStr = SEngine.SetAlignment(ContentAlignment.MiddleRight)
+        alignStr = SEngine.GetAlignmentTag(ContentAlignment.MiddleRight)
         GeneratePreviewReal()
     End Sub
 
     Private Sub radioButtonBottomLeft_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radioButtonBottomLeft.CheckedChanged
-        alignStr = SEngine.SetAlignment(ContentAlignment.BottomLeft)
+        alignStr = SEngine.GetAlignmentTag(ContentAlignment.BottomLeft)
         GeneratePreviewReal()
     End Sub
 
     Private Sub radioButtonBottomCenter_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radioButtonBottomCenter.CheckedChanged
-        alignStr = SEngine.SetAlignment(ContentAlignment.BottomCenter)
+        alignStr = SEngine.GetAlignmentTag(ContentAlignment.BottomCenter)
         GeneratePreviewReal()
     End Sub
 
     Private Sub radioButtonBottomRight_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radioButtonBottomRight.CheckedChanged
-        alignStr = SEngine.SetAlignment(ContentAlignment.BottomRight)
+        alignStr = SEngine.GetAlignmentTag(ContentAlignment.BottomRight)
         GeneratePreviewReal()
     End Sub
 
@@ -447,7 +446,7 @@ Public Class EditFont
         comboBoxFontName.Text = If(FontName <> "", FontName, "Arial")
         ' Text that is not numeric, e.g. "abc", falls back to 22.
         numericUpDownFontSize.Value = If(FontSize <> "" AndAlso IsNumeric(FontSize), Val(FontSize), 22)
-        panelPrimaryColor.BackColor = If(FontColor <> "", SEngine.HexColorToRbgColor(FontColor), Color.White)
+        panelPrimaryColor.BackColor = If(FontColor <> "", SEngine.HexColorToRgbColor(FontColor), Color.White)
         ' Only "true" (trimmed, any case) counts as checked. A missing key or any other text gives
         ' False, which matches the "True"/"False" written by SaveSettings.
         checkBoxFontBold.Checked = If(FontBold.Trim.ToLower = "true", True, False)
@@ -461,7 +460,7 @@ Public Class EditFont
         checkBoxRemoveAllEffects.Checked = If(RemoveStyles.Trim.ToLower = "true", True, False)
         checkBoxRemoveAllEffectsThenApply.Checked = If(RemoveStylesb4apply.Trim.ToLower = "true", True, False)
         checkBoxPreviewColor.Checked = If(PreviewColorEnabled.Trim.ToLower = "true", True, False)
-        panelPreviewColor.BackColor = If(PreviewColor <> "", SEngine.HexColorToRbgColor(PreviewColor), Color.Gray)
+        panelPreviewColor.BackColor = If(PreviewColor <> "", SEngine.HexColorToRgbColor(PreviewColor), Color.Gray)
 
         section = "ASS\SSA-Style"
 
@@ -477,10 +476,10 @@ Public Class EditFont
         Dim MarginV As String = INIModule.INIRead(path, section, "MarginVertical")
 
         checkBoxUseSSStyle.Checked = If(UsStyle.Trim.ToLower = "true", True, False)
-        panelPrimaryColorSubStation.BackColor = If(PrmyColor <> "", SEngine.HexColorToRbgColor(PrmyColor), Color.White)
-        panelSecondaryColor.BackColor = If(Secndclr <> "", SEngine.HexColorToRbgColor(Secndclr), Color.White)
-        panelOutlineColor.BackColor = If(OutLineclr <> "", SEngine.HexColorToRbgColor(OutLineclr), Color.Yellow)
-        panelBackColor.BackColor = If(ShadowClr <> "", SEngine.HexColorToRbgColor(ShadowClr), Color.Black)
+        panelPrimaryColorSubStation.BackColor = If(PrmyColor <> "", SEngine.HexColorToRgbColor(PrmyColor), Color.White)
+        panelSecondaryColor.BackColor = If(Secndclr <> "", SEngine.HexColorToRgbColor(Secndclr), Color.White)
+        panelOutlineColor.BackColor = If(OutLineclr <> "", SEngine.HexColorToRgbColor(OutLineclr), Color.Yellow)
+        panelBackColor.BackColor = If(ShadowClr <> "", SEngine.HexColorToRgbColor(ShadowClr), Color.Black)
         numericUpDownOutline.Value = If(Oultine <> "" AndAlso IsNumeric(Oultine), CDec(Oultine), 2)
         numericUpDownShadowWidth.Value = If(Shwadow <> "" AndAlso IsNumeric(Shwadow), CDec(Shwadow), 1)
 

@@ -194,7 +194,7 @@ Public Partial Class EditFont
         ' Values outside the control's 8..200 range raise an error. On Error Resume Next skips
         ' that error and leaves the size unchanged.
         numericUpDownFontSize.Value = If(fontSize <> "" AndAlso IsNumeric(fontSize), Val(fontSize), 22)
-        panelPrimaryColor.BackColor = If(fontColor <> "", SEngine.HexColorToRbgColor(fontColor), Color.White)
+        panelPrimaryColor.BackColor = If(fontColor <> "", SEngine.HexColorToRgbColor(fontColor), Color.White)
         ' The 1 or 0 converts to True or False. Anything other than "true", in any case, reads as
         ' unchecked.
         checkBoxFontBold.Checked = If(bold.Trim().ToLower() = "true", 1, 0)
@@ -209,7 +209,7 @@ Public Partial Class EditFont
         checkBoxRemoveAllEffects.Checked = If(removeStyles.Trim().ToLower() = "true", 1, 0)
         checkBoxRemoveAllEffectsThenApply.Checked = If(removeStylesBeforeApply.Trim().ToLower() = "true", 1, 0)
         checkBoxPreviewColor.Checked = If(previewColorEnabled.Trim().ToLower() = "true", 1, 0)
-        panelPreviewColor.BackColor = If(previewColor <> "", SEngine.HexColorToRbgColor(previewColor), Color.Gray)
+        panelPreviewColor.BackColor = If(previewColor <> "", SEngine.HexColorToRgbColor(previewColor), Color.Gray)
         pictureBoxPreview.BackColor = panelPreviewColor.BackColor
 
         'SubStation section
@@ -227,10 +227,10 @@ Public Partial Class EditFont
 
         'Set the values
         checkBoxUseSSStyle.Checked = If(useStyle.Trim().ToLower() = "true", 1, 0)
-        panelPrimaryColorSubStation.BackColor = If(primaryColor <> "", SEngine.HexColorToRbgColor(primaryColor), Color.White)
-        panelSecondaryColor.BackColor = If(secondaryColor <> "", SEngine.HexColorToRbgColor(secondaryColor), Color.White)
-        panelOutlineColor.BackColor = If(outlineColor <> "", SEngine.HexColorToRbgColor(outlineColor), Color.Yellow)
-        panelBackColor.BackColor = If(shadowColor <> "", SEngine.HexColorToRbgColor(shadowColor), Color.Black)
+        panelPrimaryColorSubStation.BackColor = If(primaryColor <> "", SEngine.HexColorToRgbColor(primaryColor), Color.White)
+        panelSecondaryColor.BackColor = If(secondaryColor <> "", SEngine.HexColorToRgbColor(secondaryColor), Color.White)
+        panelOutlineColor.BackColor = If(outlineColor <> "", SEngine.HexColorToRgbColor(outlineColor), Color.Yellow)
+        panelBackColor.BackColor = If(shadowColor <> "", SEngine.HexColorToRgbColor(shadowColor), Color.Black)
         numericUpDownOutline.Value = If(outline <> "" AndAlso IsNumeric(outline), CDec(outline), 2)
         numericUpDownShadowWidth.Value = If(shadow <> "" AndAlso IsNumeric(shadow), CDec(shadow), 1)
         customColorstr = INIModule.INIRead(MyIniFile, "FontStyle", "CustomColors")
@@ -315,7 +315,7 @@ Public Partial Class EditFont
             stringFormat.Alignment = StringAlignment.Near
             stringFormat.LineAlignment = StringAlignment.Near
             Dim p As Drawing2D.GraphicsPath = New Drawing2D.GraphicsPath()
-            Dim xOutline As Boolean = False
+            Dim newLine As Boolean = False
             Dim sb As StringBuilder = New StringBuilder()
 
             sb.Append(textBoxSampleText.Text)
@@ -345,11 +345,11 @@ Public Partial Class EditFont
                 y1 = bmp.Height - textH - 2
             End If
 
-            Dim textRenderingMethod As Integer = CInt(0)
-            Dim previewCodePage As Integer = -1
-            TextDraw.DrawText(f, stringFormat, p, sb, checkBoxFontItalic.Checked, checkBoxFontBold.Checked, checkBoxFontUnderline.Checked, x1, y1, xOutline, textRenderingMethod, previewCodePage)
-            ' The drawing order is shadow first, then outline, then fill at 1046, so the text body
-            ' sits on top.
+            Dim leftMargin As Integer = 0
+            Dim pathPointsStart As Integer = -1
+            TextDraw.DrawText(f, stringFormat, p, sb, checkBoxFontItalic.Checked, checkBoxFontBold.Checked, checkBoxFontUnderline.Checked, x1, y1, newLine, leftMargin, pathPointsStart)
+            ' The drawing order is shadow first, then outline, then fill, so the text body sits on
+            ' top.
             If checkBoxUseSSStyle.Checked Then
                 Dim outlineWidth As Integer = Convert.ToInt32(numericUpDownOutline.Value)
 
@@ -361,8 +361,8 @@ Public Partial Class EditFont
                         Dim p1 As Drawing2D.GraphicsPath = New Drawing2D.GraphicsPath()
                         sb = New StringBuilder()
                         sb.Append(textBoxSampleText.Text)
-                        Dim shadowCodePage As Integer = -1
-                        TextDraw.DrawText(f, stringFormat, p1, sb, checkBoxFontItalic.Checked, checkBoxFontBold.Checked, checkBoxFontUnderline.Checked, x1 + i + outlineWidth, y1 + i + outlineWidth, xOutline, textRenderingMethod, shadowCodePage)
+                        Dim shadowPathPointsStart As Integer = -1
+                        TextDraw.DrawText(f, stringFormat, p1, sb, checkBoxFontItalic.Checked, checkBoxFontBold.Checked, checkBoxFontUnderline.Checked, x1 + i + outlineWidth, y1 + i + outlineWidth, newLine, leftMargin, shadowPathPointsStart)
                         ' Alpha 200 of 255 lets the background show slightly through the shadow.
                         g.FillPath(New SolidBrush(Color.FromArgb(200, panelBackColor.BackColor)), p1)
                     Next
@@ -529,47 +529,47 @@ Public Partial Class EditFont
     End Sub
 
     Private Sub radioButtonTopLeft_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles radioButtonTopLeft.CheckedChanged
-        alignStr = SEngine.SetAlignment(ContentAlignment.TopLeft)
+        alignStr = SEngine.GetAlignmentTag(ContentAlignment.TopLeft)
         GeneratePreviewReal()
     End Sub
 
     Private Sub radioButtonTopCenter_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles radioButtonTopCenter.CheckedChanged
-        alignStr = SEngine.SetAlignment(ContentAlignment.TopCenter)
+        alignStr = SEngine.GetAlignmentTag(ContentAlignment.TopCenter)
         GeneratePreviewReal()
     End Sub
 
     Private Sub radioButtonTopRight_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles radioButtonTopRight.CheckedChanged
-        alignStr = SEngine.SetAlignment(ContentAlignment.TopRight)
+        alignStr = SEngine.GetAlignmentTag(ContentAlignment.TopRight)
         GeneratePreviewReal()
     End Sub
 
     Private Sub radioButtonMiddleLeft_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles radioButtonMiddleLeft.CheckedChanged
-        alignStr = SEngine.SetAlignment(ContentAlignment.MiddleLeft)
+        alignStr = SEngine.GetAlignmentTag(ContentAlignment.MiddleLeft)
         GeneratePreviewReal()
     End Sub
 
     Private Sub radioButtonMiddleCenter_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles radioButtonMiddleCenter.CheckedChanged
-        alignStr = SEngine.SetAlignment(ContentAlignment.MiddleCenter)
+        alignStr = SEngine.GetAlignmentTag(ContentAlignment.MiddleCenter)
         GeneratePreviewReal()
     End Sub
 
     Private Sub radioButtonMiddleRight_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles radioButtonMiddleRight.CheckedChanged
-        alignStr = SEngine.SetAlignment(ContentAlignment.MiddleRight)
+        alignStr = SEngine.GetAlignmentTag(ContentAlignment.MiddleRight)
         GeneratePreviewReal()
     End Sub
 
     Private Sub radioButtonBottomLeft_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles radioButtonBottomLeft.CheckedChanged
-        alignStr = SEngine.SetAlignment(ContentAlignment.BottomLeft)
+        alignStr = SEngine.GetAlignmentTag(ContentAlignment.BottomLeft)
         GeneratePreviewReal()
     End Sub
 
     Private Sub radioButtonBottomCenter_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles radioButtonBottomCenter.CheckedChanged
-        alignStr = SEngine.SetAlignment(ContentAlignment.BottomCenter)
+        alignStr = SEngine.GetAlignmentTag(ContentAlignment.BottomCenter)
         GeneratePreviewReal()
     End Sub
 
     Private Sub radioButtonBottomRight_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles radioButtonBottomRight.CheckedChanged
-        alignStr = SEngine.SetAlignment(ContentAlignment.BottomRight)
+        alignStr = SEngine.GetAlignmentTag(ContentAlignment.BottomRight)
         GeneratePreviewReal()
     End Sub
 

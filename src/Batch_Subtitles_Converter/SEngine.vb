@@ -37,32 +37,30 @@ Module SEngine
     ''' Returns a subtitle alignment tag whose digit follows the numeric keypad layout: 1 to 3 are
     ''' bottom, 4 to 6 middle and 7 to 9 top, each left to right.
     ''' </summary>
-    Public Function SetAlignment(ByVal _Alignment As Drawing.ContentAlignment) As String
-        Dim Alignmentreturn As String = String.Empty
-        Select Case _Alignment
+    Public Function GetAlignmentTag(ByVal alignment As Drawing.ContentAlignment) As String
+        Select Case alignment
             Case Drawing.ContentAlignment.BottomLeft
-                Alignmentreturn = "{\an1}"
+                Return "{\an1}"
             Case Drawing.ContentAlignment.BottomCenter
-                Alignmentreturn = "{\an2}"
+                Return "{\an2}"
             Case Drawing.ContentAlignment.BottomRight
-                Alignmentreturn = "{\an3}"
+                Return "{\an3}"
             Case Drawing.ContentAlignment.MiddleLeft
-                Alignmentreturn = "{\an4}"
+                Return "{\an4}"
             Case Drawing.ContentAlignment.MiddleCenter
-                Alignmentreturn = "{\an5}"
+                Return "{\an5}"
             Case Drawing.ContentAlignment.MiddleRight
-                Alignmentreturn = "{\an6}"
+                Return "{\an6}"
             Case Drawing.ContentAlignment.TopLeft
-                Alignmentreturn = "{\an7}"
+                Return "{\an7}"
             Case Drawing.ContentAlignment.TopCenter
-                Alignmentreturn = "{\an8}"
+                Return "{\an8}"
             Case Drawing.ContentAlignment.TopRight
-                Alignmentreturn = "{\an9}"
+                Return "{\an9}"
             ' Any value not listed falls back to bottom centre, the same tag as BottomCenter.
             Case Else
-                Alignmentreturn = "{\an2}"
+                Return "{\an2}"
         End Select
-        Return Alignmentreturn
     End Function
     ''' <summary>
     ''' SSA colours put blue first and red last after a 00 alpha byte. For example, R=255, G=128,
@@ -75,14 +73,9 @@ Module SEngine
     ''' <summary>
     ''' Reads "#RRGGBB" or "RRGGBB". For example, "#FF8000" gives 255, 128, 0. Alpha is always 255.
     ''' </summary>
-    Function HexColorToRbgColor(ByVal HexColor As String) As Color
+    Function HexColorToRgbColor(ByVal HexColor As String) As Color
         HexColor = Replace(HexColor, "#", "")
-        ' Val returns a Double, and the String locals hold it only through implicit conversion
-        ' before CInt reads it back.
-        Dim strRed As String = Val("&H" + Mid(HexColor, 1, 2))
-        Dim strGreen As String = Val("&H" + Mid(HexColor, 3, 2))
-        Dim strBlue As String = Val("&H" + Mid(HexColor, 5, 2))
-        Return Color.FromArgb(CInt(strRed), CInt(strGreen), CInt(strBlue))
+        Return Color.FromArgb(CInt(Val("&H" + Mid(HexColor, 1, 2))), CInt(Val("&H" + Mid(HexColor, 3, 2))), CInt(Val("&H" + Mid(HexColor, 5, 2))))
     End Function
 
     ''' <summary>
@@ -90,12 +83,12 @@ Module SEngine
     ''' "&amp;HFFFF0000", and a fully transparent blue gives "&amp;HFF".
     ''' </summary>
     Function ColorToRgbHexString(ByVal Color As Color) As String
-        Return "&H" + Hex(Convert.ToInt32(Color.ToArgb()))
+        Return "&H" + Hex(Color.ToArgb())
     End Function
 
     ''' <summary>
     ''' Lowercase and without alpha. For example, (255, 128, 0) gives "#ff8000", which
-    ''' HexColorToRbgColor reads back to the same RGB.
+    ''' HexColorToRgbColor reads back to the same RGB.
     ''' </summary>
     Public Function ColorToHex(ByVal c As Color) As String
         Return String.Format("#{0:x2}{1:x2}{2:x2}", c.R, c.G, c.B)

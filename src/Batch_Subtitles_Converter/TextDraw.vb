@@ -19,7 +19,7 @@ Public NotInheritable Class TextDraw
         ' same line.
         If path.PointCount > 0 Then
             Dim loopCount As Integer = 0
-            Dim pts() As PointF = path.PathPoints.Clone
+            Dim pts() As PointF = path.PathPoints
             For ptIndex As Integer = pts.Length - 1 To 0 Step -1
                 If pts(ptIndex).X > ptF.X Then
                     ptF.X = pts(ptIndex).X
@@ -85,10 +85,10 @@ Public NotInheritable Class TextDraw
         Dim pathPointsStart As Integer = -1
         DrawText(font, sf, path, sb, False, bold, False, 0, 0, newLine, lineMargin, pathPointsStart)
 
-        Dim minX As Single = 0
+        Dim maxX As Single = 0
         Dim pointCountToUse As Integer
 
-        Dim pts() As PointF = path.PathPoints.Clone
+        Dim pts() As PointF = path.PathPoints
         path.Dispose()
         sf.Dispose()
         Dim startPos As Integer = pts.Length - 42
@@ -97,10 +97,10 @@ Public NotInheritable Class TextDraw
         End If
 
         ' The points are at origin 0,0, so the largest X is a width. The result never goes below 0
-        ' because minX starts there.
+        ' because maxX starts there.
         For j As Integer = startPos To pts.Length - 1 Step 2
-            If pts(j).X > minX Then
-                minX = pts(j).X
+            If pts(j).X > maxX Then
+                maxX = pts(j).X
             End If
         Next
 
@@ -109,12 +109,12 @@ Public NotInheritable Class TextDraw
             pointCountToUse = pts.Length
         End If
         For j As Integer = 0 To pointCountToUse - 1 Step 2
-            If pts(j).X > minX Then
-                minX = pts(j).X
+            If pts(j).X > maxX Then
+                maxX = pts(j).X
             End If
         Next
 
-        Return minX
+        Return maxX
     End Function
 
     ''' <summary>
@@ -130,9 +130,9 @@ Public NotInheritable Class TextDraw
         Dim pathPointsStart As Integer = -1
         DrawText(font, sf, path, sb, False, bold, False, 0, 0, newLine, lineMargin, pathPointsStart)
 
-        Dim minY As Single = 0
+        Dim maxY As Single = 0
 
-        Dim pts() As PointF = path.PathPoints.Clone
+        Dim pts() As PointF = path.PathPoints
         path.Dispose()
         sf.Dispose()
         Dim startPos As Integer = pts.Length - 80
@@ -140,19 +140,19 @@ Public NotInheritable Class TextDraw
             startPos = 0
         End If
         For j As Integer = startPos To pts.Length - 1 Step 2
-            If pts(j).Y > minY Then
-                minY = pts(j).Y
+            If pts(j).Y > maxY Then
+                maxY = pts(j).Y
             End If
         Next
 
         ' This pass visits every other point from index 0, so together the two passes cover all
         ' even-indexed points plus the alternate points of the last 80.
         For j As Integer = 0 To pts.Length - 1 Step 2
-            If pts(j).Y > minY Then
-                minY = pts(j).Y
+            If pts(j).Y > maxY Then
+                maxY = pts(j).Y
             End If
         Next
-        Return minY
+        Return maxY
     End Function
 
 End Class
