@@ -26,7 +26,7 @@ Public Class EditFont
     ''' Mirrors checkBoxPreviewColor. When True the checkerboard is skipped, and the picture box
     ''' BackColor shows through the transparent bitmap.
     ''' </summary>
-    Dim PrvBackColor As Boolean = False
+    Dim ShowPreviewBackColor As Boolean = False
 
     ''' <summary>
     ''' Rebuilds the whole preview bitmap on every control change. The previous image is disposed
@@ -40,7 +40,7 @@ Public Class EditFont
         Using g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(m_bm)
             Dim ff As Font
 
-            If Not PrvBackColor Then
+            If Not ShowPreviewBackColor Then
                 ' Draws a checkerboard of 9-pixel cells when no preview back colour is chosen. Row
                 ' parity comes from y Mod 18 and column parity from x Mod 18. Cells (0,0) and
                 ' (9,9) are LightGray, while (9,0) and (0,9) are WhiteSmoke.
@@ -378,8 +378,6 @@ Public Class EditFont
 
         'Custom colors
         Dim ss As New StringBuilder
-        Dim a(16) As Integer
-        Dim b As Integer = 0
         ' ColorDialog.CustomColors holds 16 entries. Each one is written with a trailing ';', so
         ' on reload Split gives 17 pieces, and the last one is empty.
         For Each c As Integer In colorDialogSSAStyle.CustomColors
@@ -439,7 +437,7 @@ Public Class EditFont
         Dim FontUnderline As String = INIModule.INIRead(path, section, "Underline")
         Dim FontAlignment As String = INIModule.INIRead(path, section, "Alignment")
         Dim RemoveStyles As String = INIModule.INIRead(path, section, "RemoveStyles")
-        Dim RemoveStylesb4apply As String = INIModule.INIRead(path, section, "RemoveStylesBeforeApply")
+        Dim RemoveStylesBeforeApply As String = INIModule.INIRead(path, section, "RemoveStylesBeforeApply")
         Dim PreviewColor As String = INIModule.INIRead(path, section, "PreviewColor")
         Dim PreviewColorEnabled As String = INIModule.INIRead(path, section, "PreviewColorEnabled")
 
@@ -449,58 +447,53 @@ Public Class EditFont
         panelPrimaryColor.BackColor = If(FontColor <> "", SEngine.HexColorToRgbColor(FontColor), Color.White)
         ' Only "true" (trimmed, any case) counts as checked. A missing key or any other text gives
         ' False, which matches the "True"/"False" written by SaveSettings.
-        checkBoxFontBold.Checked = If(FontBold.Trim.ToLower = "true", True, False)
-        checkBoxFontItalic.Checked = If(FontItalic.Trim.ToLower = "true", True, False)
-        checkBoxFontUnderline.Checked = If(FontUnderline.Trim.ToLower = "true", True, False)
+        checkBoxFontBold.Checked = (FontBold.Trim.ToLower = "true")
+        checkBoxFontItalic.Checked = (FontItalic.Trim.ToLower = "true")
+        checkBoxFontUnderline.Checked = (FontUnderline.Trim.ToLower = "true")
         If FontAlignment <> "" Then
             SetCheckedRadioBtn(FontAlignment)
         Else
             radioButtonBottomCenter.Checked = True
         End If
-        checkBoxRemoveAllEffects.Checked = If(RemoveStyles.Trim.ToLower = "true", True, False)
-        checkBoxRemoveAllEffectsThenApply.Checked = If(RemoveStylesb4apply.Trim.ToLower = "true", True, False)
-        checkBoxPreviewColor.Checked = If(PreviewColorEnabled.Trim.ToLower = "true", True, False)
+        checkBoxRemoveAllEffects.Checked = (RemoveStyles.Trim.ToLower = "true")
+        checkBoxRemoveAllEffectsThenApply.Checked = (RemoveStylesBeforeApply.Trim.ToLower = "true")
+        checkBoxPreviewColor.Checked = (PreviewColorEnabled.Trim.ToLower = "true")
         panelPreviewColor.BackColor = If(PreviewColor <> "", SEngine.HexColorToRgbColor(PreviewColor), Color.Gray)
 
         section = "ASS\SSA-Style"
 
-        Dim UsStyle As String = INIModule.INIRead(path, section, "UseStyle")
-        Dim PrmyColor As String = INIModule.INIRead(path, section, "PrimaryColor")
-        Dim Secndclr As String = INIModule.INIRead(path, section, "SecondaryColor")
-        Dim OutLineclr As String = INIModule.INIRead(path, section, "OutlineColor")
-        Dim ShadowClr As String = INIModule.INIRead(path, section, "ShadowColor")
-        Dim Oultine As String = INIModule.INIRead(path, section, "Outline")
-        Dim Shwadow As String = INIModule.INIRead(path, section, "Shadow")
+        Dim UseStyle As String = INIModule.INIRead(path, section, "UseStyle")
+        Dim PrimaryColor As String = INIModule.INIRead(path, section, "PrimaryColor")
+        Dim SecondaryColor As String = INIModule.INIRead(path, section, "SecondaryColor")
+        Dim OutlineColor As String = INIModule.INIRead(path, section, "OutlineColor")
+        Dim ShadowColor As String = INIModule.INIRead(path, section, "ShadowColor")
+        Dim Outline As String = INIModule.INIRead(path, section, "Outline")
+        Dim Shadow As String = INIModule.INIRead(path, section, "Shadow")
         Dim MarginL As String = INIModule.INIRead(path, section, "MarginLeft")
         Dim MarginR As String = INIModule.INIRead(path, section, "MarginRight")
         Dim MarginV As String = INIModule.INIRead(path, section, "MarginVertical")
 
-        checkBoxUseSSStyle.Checked = If(UsStyle.Trim.ToLower = "true", True, False)
-        panelPrimaryColorSubStation.BackColor = If(PrmyColor <> "", SEngine.HexColorToRgbColor(PrmyColor), Color.White)
-        panelSecondaryColor.BackColor = If(Secndclr <> "", SEngine.HexColorToRgbColor(Secndclr), Color.White)
-        panelOutlineColor.BackColor = If(OutLineclr <> "", SEngine.HexColorToRgbColor(OutLineclr), Color.Yellow)
-        panelBackColor.BackColor = If(ShadowClr <> "", SEngine.HexColorToRgbColor(ShadowClr), Color.Black)
-        numericUpDownOutline.Value = If(Oultine <> "" AndAlso IsNumeric(Oultine), CDec(Oultine), 2)
-        numericUpDownShadowWidth.Value = If(Shwadow <> "" AndAlso IsNumeric(Shwadow), CDec(Shwadow), 1)
+        checkBoxUseSSStyle.Checked = (UseStyle.Trim.ToLower = "true")
+        panelPrimaryColorSubStation.BackColor = If(PrimaryColor <> "", SEngine.HexColorToRgbColor(PrimaryColor), Color.White)
+        panelSecondaryColor.BackColor = If(SecondaryColor <> "", SEngine.HexColorToRgbColor(SecondaryColor), Color.White)
+        panelOutlineColor.BackColor = If(OutlineColor <> "", SEngine.HexColorToRgbColor(OutlineColor), Color.Yellow)
+        panelBackColor.BackColor = If(ShadowColor <> "", SEngine.HexColorToRgbColor(ShadowColor), Color.Black)
+        numericUpDownOutline.Value = If(Outline <> "" AndAlso IsNumeric(Outline), CDec(Outline), 2)
+        numericUpDownShadowWidth.Value = If(Shadow <> "" AndAlso IsNumeric(Shadow), CDec(Shadow), 1)
 
         Dim ColorCodes As String = INIModule.INIRead(path, "FontStyle", "CustomColors")
         If ColorCodes.Trim <> "" Then
             ' There are 17 slots (indexes 0 to 16), so the empty 17th piece after the final ';'
             ' fits and becomes Val("") = 0. A longer list would run past the array, and On Error
             ' Resume Next skips those stores.
-            Dim ValidColorCodes As Integer() = New Integer(16) {}
+            Dim CustomColors As Integer() = New Integer(16) {}
 
-            Dim ix As Integer = 0
-            For Each clrcode As String In ColorCodes.Split(";"c)
-                If clrcode <> "16777215" Then
-                    ValidColorCodes(ix) = CInt(Val(clrcode))
-                    ix += 1
-                Else
-                    ValidColorCodes(ix) = CInt(Val(16777215))
-                    ix += 1
-                End If
+            Dim index As Integer = 0
+            For Each colorCode As String In ColorCodes.Split(";"c)
+                CustomColors(index) = CInt(Val(colorCode))
+                index += 1
             Next
-            colorDialogSSAStyle.CustomColors = ValidColorCodes
+            colorDialogSSAStyle.CustomColors = CustomColors
         End If
     End Sub
 
@@ -541,19 +534,19 @@ Public Class EditFont
                     SEngine.SE.SEColor = If(colorStr <> "#ffffff", " /color:" & colorStr, "")
                 ElseIf checkBoxUseSSStyle.Checked Then
                     'Assembles subtitle format tags
-                    Dim ColrCode As String = ""
+                    Dim ColorCode As String = ""
 
-                    Dim borders As String = ""
-                    borders = If(numericUpDownOutline.Value <= 0, "", "\bord" & numericUpDownOutline.Value.ToString)
-                    Dim [shadows] As String = ""
-                    [shadows] = If(numericUpDownShadowWidth.Value <= 0, "", "\shad" & numericUpDownShadowWidth.Value.ToString)
+                    Dim border As String = ""
+                    border = If(numericUpDownOutline.Value <= 0, "", "\bord" & numericUpDownOutline.Value.ToString)
+                    Dim shadow As String = ""
+                    shadow = If(numericUpDownShadowWidth.Value <= 0, "", "\shad" & numericUpDownShadowWidth.Value.ToString)
 
                     ' With outline 2 and shadow 1 this gives "\bord2\shad1\1c…&\2c…&\3c…&\4c…&". A
                     ' zero outline or zero shadow drops its tag. Argument {5} is placed right
                     ' after {0}, so shadow follows border.
-                    ColrCode = String.Format("{0}{5}\1c{1}&\2c{2}&\3c{3}&\4c{4}&", borders, SEngine.GetSsaColorString(panelPrimaryColorSubStation.BackColor), SEngine.GetSsaColorString(panelSecondaryColor.BackColor), SEngine.GetSsaColorString(panelOutlineColor.BackColor), SEngine.GetSsaColorString(panelBackColor.BackColor), [shadows])
+                    ColorCode = String.Format("{0}{5}\1c{1}&\2c{2}&\3c{3}&\4c{4}&", border, SEngine.GetSsaColorString(panelPrimaryColorSubStation.BackColor), SEngine.GetSsaColorString(panelSecondaryColor.BackColor), SEngine.GetSsaColorString(panelOutlineColor.BackColor), SEngine.GetSsaColorString(panelBackColor.BackColor), shadow)
 
-                    SEngine.SE.SEColor = " /color:" & """" & "{" & ColrCode & "}" & """"
+                    SEngine.SE.SEColor = " /color:" & """" & "{" & ColorCode & "}" & """"
                     SEngine.SE.SEASSAStyle = " /assa"
                 End If
 
@@ -667,7 +660,7 @@ Public Class EditFont
     End Sub
 
     Private Sub checkBoxPreviewColor_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles checkBoxPreviewColor.CheckedChanged
-        PrvBackColor = checkBoxPreviewColor.Checked
+        ShowPreviewBackColor = checkBoxPreviewColor.Checked
         pictureBoxPreview.BackColor = panelPreviewColor.BackColor
         GeneratePreviewReal()
     End Sub

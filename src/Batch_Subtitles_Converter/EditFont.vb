@@ -148,8 +148,6 @@ Public Partial Class EditFont
         INIModule.INIWrite_Ansi(MyIniFile, iniSection, "Outline", numericUpDownOutline.Value)
         INIModule.INIWrite_Ansi(MyIniFile, iniSection, "Shadow", numericUpDownShadowWidth.Value)
         Dim sb As New StringBuilder()
-        Dim color As Integer() = New Integer(16) {}
-        Dim colorNum As Integer = 0
         Dim i As Integer
         ' Stored as integers, each followed by ";". With the dialog's 16 custom colors that gives
         ' 16 entries and a trailing separator.
@@ -197,18 +195,18 @@ Public Partial Class EditFont
         panelPrimaryColor.BackColor = If(fontColor <> "", SEngine.HexColorToRgbColor(fontColor), Color.White)
         ' The 1 or 0 converts to True or False. Anything other than "true", in any case, reads as
         ' unchecked.
-        checkBoxFontBold.Checked = If(bold.Trim().ToLower() = "true", 1, 0)
-        checkBoxFontItalic.Checked = If(italic.Trim().ToLower() = "true", 1, 0)
-        checkBoxFontUnderline.Checked = If(underline.Trim().ToLower() = "true", 1, 0)
+        checkBoxFontBold.Checked = (bold.Trim().ToLower() = "true")
+        checkBoxFontItalic.Checked = (italic.Trim().ToLower() = "true")
+        checkBoxFontUnderline.Checked = (underline.Trim().ToLower() = "true")
 
         If alignment <> "" Then
             SetCheckedRadioBtn(alignment)
         Else
             radioButtonBottomCenter.Checked = True
         End If
-        checkBoxRemoveAllEffects.Checked = If(removeStyles.Trim().ToLower() = "true", 1, 0)
-        checkBoxRemoveAllEffectsThenApply.Checked = If(removeStylesBeforeApply.Trim().ToLower() = "true", 1, 0)
-        checkBoxPreviewColor.Checked = If(previewColorEnabled.Trim().ToLower() = "true", 1, 0)
+        checkBoxRemoveAllEffects.Checked = (removeStyles.Trim().ToLower() = "true")
+        checkBoxRemoveAllEffectsThenApply.Checked = (removeStylesBeforeApply.Trim().ToLower() = "true")
+        checkBoxPreviewColor.Checked = (previewColorEnabled.Trim().ToLower() = "true")
         panelPreviewColor.BackColor = If(previewColor <> "", SEngine.HexColorToRgbColor(previewColor), Color.Gray)
         pictureBoxPreview.BackColor = panelPreviewColor.BackColor
 
@@ -226,7 +224,7 @@ Public Partial Class EditFont
         marginVertical = INIModule.INIRead(MyIniFile, iniSection, "MarginVertical")
 
         'Set the values
-        checkBoxUseSSStyle.Checked = If(useStyle.Trim().ToLower() = "true", 1, 0)
+        checkBoxUseSSStyle.Checked = (useStyle.Trim().ToLower() = "true")
         panelPrimaryColorSubStation.BackColor = If(primaryColor <> "", SEngine.HexColorToRgbColor(primaryColor), Color.White)
         panelSecondaryColor.BackColor = If(secondaryColor <> "", SEngine.HexColorToRgbColor(secondaryColor), Color.White)
         panelOutlineColor.BackColor = If(outlineColor <> "", SEngine.HexColorToRgbColor(outlineColor), Color.Yellow)
@@ -241,16 +239,10 @@ Public Partial Class EditFont
             Dim colorNum As Integer = 0
             Dim sa As String
             For Each sa In customColorstr.Split(";"c)
-                ' Both branches store Val of the entry, so every entry is parsed the same way.
                 ' Entries past the 17th raise an out-of-range error, which is skipped, so they are
                 ' dropped.
-                If sa <> "16777215" Then
-                    color(colorNum) = CInt(Val(sa))
-                    colorNum += 1
-                Else
-                    color(colorNum) = CInt(Val(16777215))
-                    colorNum += 1
-                End If
+                color(colorNum) = CInt(Val(sa))
+                colorNum += 1
             Next
             colorDialogSSAStyle.CustomColors = color
         End If
