@@ -15,7 +15,7 @@ Public Module Program
         My.MyProject.Forms.MainForm = Nothing
         Dim form As MainForm = My.MyProject.Forms.MainForm
         form.IsUnlimitedItems = False
-        SetField(form, "_isok", True)
+        SetField(form, "_selfCheckPassed", True)
         Call form.LoadSettings()
         Return form
     End Function

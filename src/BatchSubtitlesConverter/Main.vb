@@ -643,7 +643,7 @@ Public Class Main
         End Try
     End Sub
 
-    Private Sub GetName()
+    Private Sub CheckExecutableName()
         Try
             If System.IO.Path.GetFileName(Application.ExecutablePath) <> "BatchSubtitlesConverter.exe" Then
                 MsgBox("Failed to start BatchSubtitlesConverter!" & Chr(13) & Chr(10) & _

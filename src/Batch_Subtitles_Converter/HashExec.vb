@@ -10,14 +10,13 @@ Module HashExec
     ''' </summary>
     Public Function GetHash() As Integer
         Try
-            Dim readContents = My.Computer.FileSystem.ReadAllText((My.Application.Info.DirectoryPath & "\BatchSubtitlesConverter.dat"))
-            Dim calculatevalue = getSHA512Hash((My.Application.Info.DirectoryPath & "\BatchSubtitlesConverter.exe"))
-            Dim convertedstring = getHex(calculatevalue)
+            Dim readContents = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\BatchSubtitlesConverter.dat")
+            Dim convertedstring = getHex(getSHA512Hash(My.Application.Info.DirectoryPath & "\BatchSubtitlesConverter.exe"))
             If Not (convertedstring = readContents) Then
                 Return -1
             End If
 
-            If convertedstring = readContents AndAlso GetName() = 0 Then
+            If convertedstring = readContents AndAlso CheckExecutableName() = 0 Then
                 Return 0
             End If
         Catch ex As Exception
@@ -27,7 +26,7 @@ Module HashExec
         Return 0
     End Function
 
-    Private Function GetName() As Integer
+    Private Function CheckExecutableName() As Integer
         Try
             If System.IO.Path.GetFileName(System.Windows.Forms.Application.ExecutablePath) <> "BatchSubtitlesConverter.exe" Then
                 Return -1
@@ -39,10 +38,9 @@ Module HashExec
         Return 0
     End Function
 
-    Private Function getSHA512Hash(ByVal input As String) As String
+    Private Function getSHA512Hash(ByVal filePath As String) As String
         ' Lowercase two-digit hex per byte, giving 128 characters for the 64-byte hash.
-        Dim inputstream = New FileStream(input, FileMode.Open, FileAccess.Read, FileShare.Read)
-        Dim calculatedhash = System.Security.Cryptography.SHA512.Create().ComputeHash(inputstream)
+        Dim calculatedhash = SHA512.Create().ComputeHash(New FileStream(filePath, FileMode.Open, FileAccess.Read, FileShare.Read))
 
         Dim sbhash As New StringBuilder()
         For i As Integer = 0 To calculatedhash.Length - 1
@@ -59,9 +57,8 @@ Module HashExec
     Private Function getHex(ByVal str As String) As String
         Dim enc As New UnicodeEncoding()
         Dim hexstring As New StringBuilder()
-        Dim charN_CodeI As Byte
-        For Each charN_CodeI In enc.GetBytes(str)
-            hexstring.Append(Hex(charN_CodeI))
+        For Each b As Byte In enc.GetBytes(str)
+            hexstring.Append(Hex(b))
         Next
 
         Return hexstring.ToString()

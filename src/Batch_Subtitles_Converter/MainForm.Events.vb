@@ -10,9 +10,9 @@ Partial Public Class MainForm
 #Region "Save Settings"
     Public Sub SaveSettings()
         On Error Resume Next
-        ' The settings are written only when _isok is set. On Error Resume Next lets a failed
-        ' write fall through to the next key, so one bad key does not stop the rest.
-        If _isok Then
+        ' The settings are written only when _selfCheckPassed is set. On Error Resume Next lets a
+        ' failed write fall through to the next key, so one bad key does not stop the rest.
+        If _selfCheckPassed Then
             Dim filename As String
             Dim section As String = "BatchSubtitlesConverter"
             filename = My.Application.Info.DirectoryPath & "\BatchSubtitlesConverter.ini"
@@ -49,11 +49,11 @@ Partial Public Class MainForm
         ' Reset the Unlimited flag.
         IsUnlimitedItems = False
 
-        GetName()
+        CheckExecutableName()
 
-        GetNameDll()
+        CheckLibrary()
 
-        CheckMe()
+        CheckSelfHash()
 
         ' Extract the readme to the readme path if it's missing
         If Not File.Exists(ReadmePath) Or Not File.Exists(LicensePath) Then

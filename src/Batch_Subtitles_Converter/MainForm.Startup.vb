@@ -21,7 +21,7 @@ Partial Public Class MainForm
     ''' "Whitelist" value.
     ''' </summary>
     Public Shared WhitelistFormat As String = SubtitleFormat
-    Private Sub GetName()
+    Private Sub CheckExecutableName()
         Try
             ' The file name is compared exactly, so a renamed executable refuses to start.
             If Path.GetFileName(Application.ExecutablePath) <> "BatchSubtitlesConverter.exe" Then
@@ -39,7 +39,7 @@ Partial Public Class MainForm
             End
         End Try
     End Sub
-    Private Sub GetNameDll()
+    Private Sub CheckLibrary()
         Try
             ' The dll name comes from the executable name, so BatchSubtitlesConverter.exe looks
             ' for BatchSubtitlesConverter.dll in the executable's folder, whatever the working
@@ -67,27 +67,22 @@ Partial Public Class MainForm
         End Try
 
     End Sub
-    Private Sub CheckMe()
+    Private Sub CheckSelfHash()
         Dim s As New SelfCheck
-        ' _isok is True only when corruptHash reports no corruption.
-        _isok = Not s.corruptHash()
-        If Not _isok Then
+        ' _selfCheckPassed is True only when IsCorrupted reports no corruption.
+        _selfCheckPassed = Not s.IsCorrupted()
+        If Not _selfCheckPassed Then
             ' VB has no "\n" escape, so Replace turns the literal into a real line break.
             MessageBox.Show("Application is Corrupted!\nPlease Re-download BatchSubtitlesConverter!".Replace("\n", vbNewLine), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Hand)
             End
         End If
     End Sub
     Private Function IsAdmin() As Boolean
-        Dim _IsAdmin As Boolean = False
         ' Without this policy CurrentPrincipal is not a WindowsPrincipal and the DirectCast below
         ' fails.
         System.AppDomain.CurrentDomain.SetPrincipalPolicy(System.Security.Principal.PrincipalPolicy.WindowsPrincipal)
-        Dim prin As System.Security.Principal.WindowsPrincipal
-        prin = DirectCast(System.Threading.Thread.CurrentPrincipal, System.Security.Principal.WindowsPrincipal)
-        If prin.IsInRole(System.Security.Principal.WindowsBuiltInRole.Administrator) Then
-            _IsAdmin = True
-        End If
-        Return _IsAdmin
+        Dim prin As System.Security.Principal.WindowsPrincipal = DirectCast(System.Threading.Thread.CurrentPrincipal, System.Security.Principal.WindowsPrincipal)
+        Return prin.IsInRole(System.Security.Principal.WindowsBuiltInRole.Administrator)
     End Function
 
 #End Region

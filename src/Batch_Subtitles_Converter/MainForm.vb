@@ -105,7 +105,7 @@ Partial Public Class MainForm
     Private CurrentListViewIndex As Integer
     Private ConvertedFilesCount As Integer = 0
     Private RemovedFiles As Integer = 0
-    Private _isok As Boolean = False
+    Private _selfCheckPassed As Boolean = False
 
     ''' <summary>
     ''' WithEvents lets this form handle the converter's events with Handles clauses. A new instance

@@ -9,12 +9,12 @@ Public Class SelfCheck
     ''' Returns the SHA-512 of the file as 128 lowercase hex characters. It returns Nothing for an
     ''' empty file or when opening or hashing fails.
     ''' </summary>
-    Private Function getSHA512Hash(ByVal str As String) As String
+    Private Function getSHA512Hash(ByVal filePath As String) As String
         Dim sb As New StringBuilder()
         Try
             Dim fileData As Byte()
 
-            Using st As New FileStream(str, FileMode.Open, FileAccess.Read, FileShare.Read)
+            Using st As New FileStream(filePath, FileMode.Open, FileAccess.Read, FileShare.Read)
                 If st.Length < 1 Then
                     Return Nothing
                 End If
@@ -24,11 +24,9 @@ Public Class SelfCheck
 
             Dim hashValue As Byte() = SHA512.Create().ComputeHash(fileData)
 
-            Dim i As Integer
-            Dim icount As Integer = hashValue.Length - 1
-            For i = 0 To icount
-                sb.Append(hashValue(i).ToString("x2"))
-            Next i
+            For Each b As Byte In hashValue
+                sb.Append(b.ToString("x2"))
+            Next
 
             Array.Clear(hashValue, 0, hashValue.Length)
 
@@ -59,27 +57,23 @@ Public Class SelfCheck
     ''' The expected value is read from a file beside the executable with ".dat" in place of ".exe".
     ''' ReadAllText keeps any trailing newline, so that file must hold exactly the getHex output.
     ''' </summary>
-    Private Function readSelfCheckInputValue(ByVal str As String) As String
+    Private Function readSelfCheckInputValue(ByVal exePath As String) As String
         Try
-            Dim datafile As String
-            datafile = str.ToLower.Replace(".exe", ".dat")
-            Return System.IO.File.ReadAllText(datafile)
+            Return System.IO.File.ReadAllText(exePath.ToLower.Replace(".exe", ".dat"))
         Catch ex As Exception
             Return Nothing
         End Try
     End Function
-    Private Function getSelfCheck(ByVal str As String) As String
-        Return getHex(getSHA512Hash(str))
+    Private Function getSelfCheck(ByVal exePath As String) As String
+        Return getHex(getSHA512Hash(exePath))
     End Function
     ''' <summary>
     ''' True means the check failed or could not run. False is returned only when both strings
     ''' compare equal.
     ''' </summary>
-    Public Function corruptHash() As Boolean
+    Public Function IsCorrupted() As Boolean
         Try
-            Dim selfpath As String
-            selfpath = Application.ExecutablePath
-            If getSelfCheck(selfpath) = readSelfCheckInputValue(selfpath) Then
+            If getSelfCheck(Application.ExecutablePath) = readSelfCheckInputValue(Application.ExecutablePath) Then
                 Return False
             End If
         Catch ex As Exception
