@@ -14,8 +14,8 @@ Public Class ASSStylesFontResizer
 
     Private Function FindExactStringInListViewTag(ByVal str As String, ByVal ListViewControl As ListView) As Boolean
 
-        ' An empty path returns False, the default, so it is never treated as already listed.
-        If str = String.Empty Then Exit Function
+        ' An empty path is never treated as already listed.
+        If str = String.Empty Then Return False
 
         Dim Result As Boolean = False
 
@@ -86,7 +86,7 @@ Public Class ASSStylesFontResizer
 
                         End If
                     Next
-                    Me.ButtonResize.Enabled = CBool(Me.ListViewFiles.Items.Count > 0)
+                    Me.ButtonResize.Enabled = Me.ListViewFiles.Items.Count > 0
                 End If
             End With
 
@@ -203,7 +203,7 @@ Public Class ASSStylesFontResizer
             End If
         Next
 
-        Me.ButtonResize.Enabled = CBool(Me.ListViewFiles.Items.Count > 0)
+        Me.ButtonResize.Enabled = Me.ListViewFiles.Items.Count > 0
 
     End Sub
 
@@ -219,14 +219,12 @@ Public Class ASSStylesFontResizer
     Private Sub BackgroundWorkerResize_DoWork(sender As Object, e As DoWorkEventArgs) Handles BackgroundWorkerResize.DoWork
 
         Dim ApplyToAllStyles As Boolean = CBool(e.Argument(0))
-        ' DecreaseFontSize is True for index 0, "Increase Size By :", and a True value adds
-        ' FontSize below; index 1 subtracts it.
-        Dim DecreaseFontSize As Boolean = CBool(e.Argument(1))
+        ' IncreaseFontSize is True for index 0, "Increase Size By :", and adds FontSize below;
+        ' index 1 subtracts it.
+        Dim IncreaseFontSize As Boolean = CBool(e.Argument(1))
         Dim FontSize As Integer = CInt(e.Argument(2))
         Dim Files As String() = e.Argument(3)
         Dim CurrentFile As String = ""
-
-        Dim Index As Integer
 
         Try
 
@@ -272,7 +270,7 @@ Public Class ASSStylesFontResizer
                             ' is rounded to Integer, so 20.5 becomes 20. A line with fewer than
                             ' three fields throws and ends the whole run.
                             Dim OldFontSize As Integer = Val(StyleFields(2))
-                            Dim NewFontSize As Integer = If(DecreaseFontSize, OldFontSize + FontSize, OldFontSize - FontSize)
+                            Dim NewFontSize As Integer = If(IncreaseFontSize, OldFontSize + FontSize, OldFontSize - FontSize)
                             StyleFields(2) = CStr(NewFontSize)
                             strBuilder.AppendLine(String.Join(",", StyleFields))
                         Else
@@ -282,7 +280,7 @@ Public Class ASSStylesFontResizer
                             If styleline.ToLower.StartsWith("style: default") Then
                                 Dim StyleFields As String() = styleline.Split(","c)
                                 Dim OldFontSize As Integer = Val(StyleFields(2))
-                                Dim NewFontSize As Integer = If(DecreaseFontSize, OldFontSize + FontSize, OldFontSize - FontSize)
+                                Dim NewFontSize As Integer = If(IncreaseFontSize, OldFontSize + FontSize, OldFontSize - FontSize)
                                 StyleFields(2) = CStr(NewFontSize)
                                 strBuilder.AppendLine(String.Join(",", StyleFields))
                             Else
@@ -305,8 +303,6 @@ Public Class ASSStylesFontResizer
                 IO.File.WriteAllText(CurrentFile, strBuilder.ToString, FileEncoding)
 
                 BackgroundWorkerResize.ReportProgress(i, "Done.")
-
-                Index += 1
 
             Next
 
@@ -363,7 +359,7 @@ Public Class ASSStylesFontResizer
 
                     End If
                 Next
-                Me.ButtonResize.Enabled = CBool(Me.ListViewFiles.Items.Count > 0)
+                Me.ButtonResize.Enabled = Me.ListViewFiles.Items.Count > 0
             End If
         End With
 

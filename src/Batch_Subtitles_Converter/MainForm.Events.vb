@@ -132,8 +132,8 @@ Partial Public Class MainForm
         For Each s As String In Values
             ' Each rate is shown with the system decimal separator, so "23.976" appears as
             ' "23,976" where a comma is the separator.
-            ComboBoxInputFPS.Items.Add(ChangeToSystemDecimalSeparator((s)))
-            ComboBoxOutputFPS.Items.Add(ChangeToSystemDecimalSeparator((s)))
+            ComboBoxInputFPS.Items.Add(ChangeToSystemDecimalSeparator(s))
+            ComboBoxOutputFPS.Items.Add(ChangeToSystemDecimalSeparator(s))
         Next
 
         ' Load Settings.
@@ -376,7 +376,7 @@ Partial Public Class MainForm
 
                             ' The label shows the current conversion index against the total
                             ' number of items in the list.
-                            LabelProgress.Text = String.Format(("Progress ( {0} / {1} )"), _
+                            LabelProgress.Text = String.Format("Progress ( {0} / {1} )", _
                                                                CurrentListViewIndex, _
                                                                ListViewFiles.Items.Count)
                             ' One matching entry is enough; the file is listed once.
@@ -416,7 +416,7 @@ Partial Public Class MainForm
                     ' Add count..
                     count_added += 1
 
-                    LabelProgress.Text = String.Format(("Progress ( {0} / {1} )"), _
+                    LabelProgress.Text = String.Format("Progress ( {0} / {1} )", _
                                                        CurrentListViewIndex, _
                                                        ListViewFiles.Items.Count)
                 Next
@@ -578,7 +578,7 @@ Partial Public Class MainForm
         For Each lvi As ListViewItem In ListViewFiles.SelectedItems
             RemovedFiles += 1
             ListViewFiles.Items.Remove(lvi)
-            LabelProgress.Text = String.Format(("Progress ( {0} / {1} )"), _
+            LabelProgress.Text = String.Format("Progress ( {0} / {1} )", _
                                                CurrentListViewIndex, _
                                                ListViewFiles.Items.Count)
             LabelStatus.Text = String.Format("{0} files were removed.", _
@@ -593,7 +593,7 @@ Partial Public Class MainForm
             ProgressBarValue.Value = 0
             LabelPercent.Text = "0%"
             LabelStatus.Text = "( CTRL+F to add Files - CTRL+D to add Files from Folders )"
-            LabelProgress.Text = String.Format(("Progress ( {0} / {1} )"), _
+            LabelProgress.Text = String.Format("Progress ( {0} / {1} )", _
                                                0, _
                                                0)
         End If
@@ -647,7 +647,7 @@ Partial Public Class MainForm
                 OutputFolder = .SelectedPath
                 SetOutputFolderToolStripMenuItem.ToolTipText = "Output folder: (Right mouse click to clear it)" & vbNewLine & """" & OutputFolder & """"
                 ' Remembering the output folder is possible only once a folder has been set.
-                RememberOutputFolderToolStripMenuItem.Enabled = If(OutputFolder = "", False, True)
+                RememberOutputFolderToolStripMenuItem.Enabled = OutputFolder <> ""
             End If
         End With
     End Sub

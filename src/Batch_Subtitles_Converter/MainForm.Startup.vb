@@ -1,5 +1,4 @@
 Imports System.IO, System.Runtime.InteropServices, Nikse.SubtitleEdit.Core, System.Text.RegularExpressions
-Imports Batch_Subtitles_Converter.EncodingDetector
 
 Namespace Batch_Subtitles_Converter
 Partial Public Class MainForm
@@ -91,7 +90,7 @@ Partial Public Class MainForm
     Private Sub CLIConvert_UpdateText(ByVal str As String) Handles CLIConvert.UpdateText
         ' Writes progress into the status column (sub-item 1) of the row being converted. DoEvents
         ' lets the list repaint while the conversion runs on the UI thread.
-        ListViewFiles.Items(CurrentListViewIndex).SubItems(1).Text = String.Format(str)
+        ListViewFiles.Items(CurrentListViewIndex).SubItems(1).Text = str
         Application.DoEvents()
     End Sub
 
@@ -245,27 +244,27 @@ Partial Public Class MainForm
         Dim outputFps As String = INIModule.INIRead(BatchSubtitlesConverterSettingsFile, BatchSubtitlesConverter, "ToFPS")
         Dim timeCode As String = INIModule.INIRead(BatchSubtitlesConverterSettingsFile, BatchSubtitlesConverter, "Time")
         Dim timeCodeSet As String = INIModule.INIRead(BatchSubtitlesConverterSettingsFile, BatchSubtitlesConverter, "TimeSet")
-        Dim tabPage1SpeedPercent As String = INIModule.INIRead(BatchSubtitlesConverterSettingsFile, BatchSubtitlesConverter, "Speed")
+        Dim speedPercent As String = INIModule.INIRead(BatchSubtitlesConverterSettingsFile, BatchSubtitlesConverter, "Speed")
         Dim searchSubFolders As String = INIModule.INIRead(BatchSubtitlesConverterSettingsFile, BatchSubtitlesConverter, "SearchSubFolders")
         Dim whitelist As String = INIModule.INIRead(BatchSubtitlesConverterSettingsFile, BatchSubtitlesConverter, "Whitelist")
         ' An empty stored format falls back to Advanced Sub Station Alpha.
-        ComboBoxFormat.Text = If(Not String.Equals(outputFileType, "") = True, outputFileType, "Advanced Sub Station Alpha (*.ass)")
-        ComboBoxEncoding.Text = If(Not String.Equals(inputTextEncoding, "") = True, inputTextEncoding, "")
-        ComboBoxInputFPS.Text = If(Not String.Equals(inputFps, "") = True, inputFps, "")
-        ComboBoxOutputFPS.Text = If(Not String.Equals(outputFps, "") = True, outputFps, "")
+        ComboBoxFormat.Text = If(outputFileType <> "", outputFileType, "Advanced Sub Station Alpha (*.ass)")
+        ComboBoxEncoding.Text = inputTextEncoding
+        ComboBoxInputFPS.Text = inputFps
+        ComboBoxOutputFPS.Text = outputFps
         ' The shift is stored in milliseconds. Val reads the leading number and gives 0 for empty
         ' or non-numeric text, e.g. "1500" becomes 1.5 seconds.
         TimeUpDownAdjustTime.TimeCode = Nikse.SubtitleEdit.Core.TimeCode.FromSeconds(CDbl(Val(timeCode)) / 1000.0)
         ComboBoxAdjustTime.Text = timeCodeSet
         ' Only "true", in any letter case, checks the item. Anything else, including empty,
         ' unchecks it.
-        Me.SearchSubfoldersToolStripMenuItem.Checked = If(searchSubFolders.ToLower.ToString <> "true", False, True)
-        Me.OverwriteFilesToolStripMenuItem.Checked = If(overwriteSubs.ToLower.ToString <> "true", False, True)
-        Me.ApplyStyleToolStripMenuItem.Checked = If(alwaysApplyEffects.ToLower.ToString <> "true", False, True)
-        Me.RemoveUneededSpacesToolStripMenuItem.Checked = If(removeUneededSpaces.ToLower.ToString <> "true", False, True)
-        Me.RemoveEmptyLineBreaksToolStripMenuItem.Checked = If(removeEmptyLineBreaks.ToLower.ToString <> "true", False, True)
-        Me.RememberOutputFolderToolStripMenuItem.Checked = If(rememberOutputFolder.ToLower.ToString <> "true", False, True)
-        OutputFolder = If(Not String.Equals(outputFolder1, "") = True, outputFolder1, "")
+        Me.SearchSubfoldersToolStripMenuItem.Checked = (searchSubFolders.ToLower = "true")
+        Me.OverwriteFilesToolStripMenuItem.Checked = (overwriteSubs.ToLower = "true")
+        Me.ApplyStyleToolStripMenuItem.Checked = (alwaysApplyEffects.ToLower = "true")
+        Me.RemoveUneededSpacesToolStripMenuItem.Checked = (removeUneededSpaces.ToLower = "true")
+        Me.RemoveEmptyLineBreaksToolStripMenuItem.Checked = (removeEmptyLineBreaks.ToLower = "true")
+        Me.RememberOutputFolderToolStripMenuItem.Checked = (rememberOutputFolder.ToLower = "true")
+        OutputFolder = outputFolder1
         ' A whitelist of only spaces is ignored so the dialog filter never ends up blank.
         If whitelist.Replace(" ", "") <> "" Then WhitelistFormat = whitelist
         ' With no output folder, remembering it is disabled and unchecked, overriding the value
@@ -276,7 +275,7 @@ Partial Public Class MainForm
             RememberOutputFolderToolStripMenuItem.Checked = False
         Else
             ' The path is wrapped in quotes in the tooltip.
-            SetOutputFolderToolStripMenuItem.ToolTipText = String.Concat(New String() {"Output folder: (Right mouse click to clear it)" & vbNewLine & """", OutputFolder, """"})
+            SetOutputFolderToolStripMenuItem.ToolTipText = "Output folder: (Right mouse click to clear it)" & vbNewLine & """" & OutputFolder & """"
         End If
         ' The converter's output folder switch follows the item as loaded.
         RememberOutputFolderToolStripMenuItem_Click(Nothing, EventArgs.Empty)

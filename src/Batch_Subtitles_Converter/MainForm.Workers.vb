@@ -111,7 +111,7 @@ Partial Public Class MainForm
                         ListViewFiles.Items(CurrentListViewIndex).SubItems(1).Text = String.Format("Done, Output {0} file(s).", CLIConvert.ConvertedSubCount)
                         ' else output the Done.
                     ElseIf CLIConvert.ConvertedSubCount = 1 Then
-                        ListViewFiles.Items(CurrentListViewIndex).SubItems(1).Text = String.Format("Done.")
+                        ListViewFiles.Items(CurrentListViewIndex).SubItems(1).Text = "Done."
                     End If
                 End If
 
