@@ -203,20 +203,18 @@ Public Class Main
                     Exit Sub
                 End Try
                 If My.Computer.FileSystem.FileExists(SubtitleExe) = False Then
-                    MsgBox("file is not exits!" + Chr(13) + Chr(10) + _
+                    MsgBox("file is not exits!" + vbCrLf + _
                            "Please download the Patch Subtitles Converter and try again.", _
                            MsgBoxStyle.Exclamation, "Confirmation")
                     Me.Close()
                     Exit Sub
                 End If
                 If ((C_ToFPS.Enabled = True) AndAlso (C_ToFPS.Text.Trim = "")) Then
-                    ' YesNo (4) with Question and Critical shows the exclamation icon, since 16 +
-                    ' 32 = 48. Yes clears the From FPS field, which drops the /fps switch.
-                    Dim MsgBoxResults As MsgBoxResult = MsgBox("Second FPS field is Empty!" + Chr(13) + Chr(10) + _
-                                                               "FPS Conversion is not Possible!" + Chr(13) + Chr(10) + _
+                    ' Yes clears the From FPS field, which drops the /fps switch.
+                    Dim MsgBoxResults As MsgBoxResult = MsgBox("Second FPS field is Empty!" + vbCrLf + _
+                                                               "FPS Conversion is not Possible!" + vbCrLf + _
                                                                "Continue without using the FPS Conversion?", _
-                                                               MsgBoxStyle.YesNo + MsgBoxStyle.Question _
-                                                               + MsgBoxStyle.Critical, "Confirmation")
+                                                               MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation, "Confirmation")
                     If MsgBoxResults = MsgBoxResult.No Then
                         Exit Sub
                     Else
@@ -224,11 +222,10 @@ Public Class Main
                     End If
                 End If
                 If ((C_ToFPS.Enabled = True) AndAlso (C_FromFPS.Text.Trim = C_ToFPS.Text.Trim)) Then
-                    Dim MsgBoxResults As MsgBoxResult = MsgBox("Both FPS are Same!" + Chr(13) + Chr(10) + _
-                                                               "FPS Conversion is not Possible!" + Chr(13) + Chr(10) + _
+                    Dim MsgBoxResults As MsgBoxResult = MsgBox("Both FPS are Same!" + vbCrLf + _
+                                                               "FPS Conversion is not Possible!" + vbCrLf + _
                                                                "Continue without using the FPS Conversion?", _
-                                                               MsgBoxStyle.YesNo + MsgBoxStyle.Critical _
-                                                               + MsgBoxStyle.Question, "Confirmation")
+                                                               MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation, "Confirmation")
                     If MsgBoxResults = MsgBoxResult.No Then
                         Exit Sub
                     Else
@@ -247,14 +244,11 @@ Public Class Main
                     toolStripMainMenu.Enabled = False
                     BackgroundWorker_Convert.RunWorkerAsync()
                 Else
-                    ' OkCancel (1) plus AbortRetryIgnore (2) gives 3, the YesNoCancel button set,
-                    ' which is why Yes and No are the results tested. Critical (16) plus Question
-                    ' (32) gives 48, the exclamation icon. Choosing Cancel does nothing.
-                    Dim MsgBoxResults As MsgBoxResult = MsgBox("The files will be converted to the same folder as the source files!" + Chr(13) + Chr(10) + _
-                                                                Chr(13) + Chr(10) + _
+                    ' Choosing Cancel does nothing.
+                    Dim MsgBoxResults As MsgBoxResult = MsgBox("The files will be converted to the same folder as the source files!" + vbCrLf + _
+                                                                vbCrLf + _
                                                                 "Click Yes to continue or No to choose the Output folder.", _
-                                                                MsgBoxStyle.ApplicationModal + MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore _
-                                                                + MsgBoxStyle.Critical + MsgBoxStyle.Question, "Confirmation")
+                                                                MsgBoxStyle.ApplicationModal + MsgBoxStyle.YesNoCancel + MsgBoxStyle.Exclamation, "Confirmation")
                     If MsgBoxResults = MsgBoxResult.Yes Then
                         L_AddFiles.Enabled = False
                         L_New.Enabled = False
@@ -536,7 +530,7 @@ Public Class Main
         T_Status.Text = String.Format("Result is ( {0} / {1} ) Successed", ListView_Files.Items.Count - error_counter, ListView_Files.Items.Count)
         ProgressBar1.Visible = False
         B_Convert.Text = "Convert"
-        MsgBox("Converting is Done!", MsgBoxStyle.Information + 262144, "Confirmation")
+        MsgBox("Converting is Done!", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground, "Confirmation")
     End Sub
 
     Public StoreSettingsPath As String = ""
@@ -606,7 +600,7 @@ Public Class Main
         ' A result of -1 disables and closes the form.
         If HashExec.GetHash() = -1 Then
             Me.Enabled = False
-            MsgBox("Failed to start BatchSubtitlesConverter!" & Chr(13) & Chr(10) & _
+            MsgBox("Failed to start BatchSubtitlesConverter!" & vbCrLf & _
                    "Please re-download BatchSubtitlesConverter and try it again!", MsgBoxStyle.Critical, "Fatal Error!")
             Me.Close()
         Else
@@ -646,13 +640,13 @@ Public Class Main
     Private Sub CheckExecutableName()
         Try
             If System.IO.Path.GetFileName(Application.ExecutablePath) <> "BatchSubtitlesConverter.exe" Then
-                MsgBox("Failed to start BatchSubtitlesConverter!" & Chr(13) & Chr(10) & _
+                MsgBox("Failed to start BatchSubtitlesConverter!" & vbCrLf & _
                        "Please Re-download BatchSubtitlesConverter and try it again!", MsgBoxStyle.Critical, "Fatal Error!")
                 Me.Close()
                 End
             End If
         Catch ex As Exception
-            MsgBox("Failed to start BatchSubtitlesConverter!" & Chr(13) & Chr(10) & _
+            MsgBox("Failed to start BatchSubtitlesConverter!" & vbCrLf & _
                        "Please Re-download BatchSubtitlesConverter and try it again!", MsgBoxStyle.Critical, "Fatal Error!")
             Me.Close()
             End
@@ -683,9 +677,7 @@ Public Class Main
     Private Sub NewToolStripMenuItem1_Click(ByVal sender As System.Object, _
                                             ByVal e As System.EventArgs) Handles L_New.Click
         If ListView_Files.Items.Count > 0 Then
-            ' 262144 brings the box to the foreground, 48 is the exclamation icon and 1 gives
-            ' OK/Cancel buttons.
-            Dim RequestRestart As MsgBoxResult = MsgBox("Clear List & Reset Changes?", 262144 + 48 + 1, "Confirmation")
+            Dim RequestRestart As MsgBoxResult = MsgBox("Clear List & Reset Changes?", MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Exclamation + MsgBoxStyle.OkCancel, "Confirmation")
             If RequestRestart = MsgBoxResult.Ok Then
                 C_Format.SelectedIndex = 9
                 C_Encoding.SelectedIndex = 0
@@ -818,11 +810,10 @@ Public Class Main
         Else
             Try
                 Dim CancelBatchSubtitlesConverter As MsgBoxResult
-                ' 262144 brings the box to the foreground, 48 is the exclamation icon and 4 gives
-                ' Yes/No buttons. No cancels the close.
+                ' No cancels the close.
                 CancelBatchSubtitlesConverter = MsgBox("Operation is active" & _
-                                                       Chr(13) & Chr(10) & "Do you want to stop it and close?", _
-                                                       262144 + 48 + 4, "Confirmation")
+                                                       vbCrLf & "Do you want to stop it and close?", _
+                                                       MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo, "Confirmation")
                 If CancelBatchSubtitlesConverter = MsgBoxResult.Yes Then
                     BackgroundWorker_Convert.CancelAsync()
                     TerminateProc.Kill()
@@ -861,7 +852,7 @@ Public Class Main
         Try
             Process.Start("https://converter-site.example/")
         Catch ex As Exception
-            MsgBox(ex.Message, vbOKOnly + 262144, "Error Openning URL")
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly + MsgBoxStyle.MsgBoxSetForeground, "Error Openning URL")
         End Try
     End Sub
 
@@ -897,9 +888,9 @@ Public Class Main
         Try
             Process.Start("https://www.paypal.com/cgi-bin/webscr?cmd=_s-xclick&hosted_button_id=YOUR_BUTTON_ID")
         Catch ex As Exception
-            MsgBox(ex.Message + Chr(13) + Chr(10) + Chr(13) + Chr(10) + _
-                   "If you want to donate and this error appeared" + Chr(13) + Chr(10) + _
-                   "Please send the amount you like to donate@converter-site.example", vbOKOnly + 262144, "Error Openning URL")
+            MsgBox(ex.Message + vbCrLf + vbCrLf + _
+                   "If you want to donate and this error appeared" + vbCrLf + _
+                   "Please send the amount you like to donate@converter-site.example", MsgBoxStyle.OkOnly + MsgBoxStyle.MsgBoxSetForeground, "Error Openning URL")
         End Try
     End Sub
 
@@ -1123,7 +1114,7 @@ Public Class Main
         ' As with Remove, the list is not cleared while a worker indexes into it.
         If ListView_Files.Items.Count > 0 AndAlso Not (BackgroundWorker_ADDFiles.IsBusy) AndAlso Not (BackgroundWorker_Convert.IsBusy) Then
             Dim ClearIt As MsgBoxResult
-            ClearIt = MsgBox("Clear all files?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirmation")
+            ClearIt = MsgBox("Clear all files?", MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation, "Confirmation")
             If ClearIt = MsgBoxResult.Yes Then
                 ListView_Files.Items.Clear()
                 T_Status.Text = "..."
