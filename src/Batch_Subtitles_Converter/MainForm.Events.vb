@@ -678,12 +678,6 @@ Partial Public Class MainForm
     End Sub
 #End Region
 
-#Region "Plugins Menu"
-#End Region
-
-#Region "Fixes Menu"
-#End Region
-
 #Region "Help Menu"
     Private Sub ReadmeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ReadmeToolStripMenuItem.Click
         ReadmeForm.ShowDialog()

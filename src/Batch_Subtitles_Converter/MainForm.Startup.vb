@@ -4,7 +4,7 @@ Namespace Batch_Subtitles_Converter
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-#Region "Properties"
+#Region "File Types and Start-up Checks"
 
     ''' <summary>
     ''' Filter pattern for the file dialog. It must list the same extensions as SubtitleFormatArray,

@@ -8,14 +8,6 @@ Namespace Batch_Subtitles_Converter
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-#Region "Controls"
-
-#End Region
-
-#Region "Variables"
-
-#End Region
-
 #Region "Background Worker"
 
     ' BackgroundWorkerConvert.DoWork
@@ -162,7 +154,7 @@ Partial Public Class MainForm
 
 #End Region
 
-#Region "Public Shared"
+#Region "Helpers"
 
     ''' <summary>
     ''' Nothing is treated as an empty array. The result is always a new array: {"a"} plus "b" gives
@@ -310,7 +302,7 @@ Partial Public Class MainForm
 
 #End Region
 
-#Region "Tools - Drop Down Menu Strip"
+#Region "Font Style Menu"
 
     Private Sub ToolStripDropDownButtonFontStyle_DropDownOpening(sender As Object, e As EventArgs) Handles ToolStripDropDownButtonFontStyle.DropDownOpening
         ToolStripDropDownButtonFontStyle.Enabled = (BackgroundWorkerConvert.IsBusy = False)
@@ -382,7 +374,7 @@ Partial Public Class MainForm
 
 #End Region
 
-#Region "Apply Style"
+#Region "Plugins Menu"
 
     Private Sub ASSSSAStylesFontResizerToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ASSSSAStylesFontResizerToolStripMenuItem.Click
         ' The main form is hidden while the modal resizer dialog is open and shown again once it
@@ -394,7 +386,7 @@ Partial Public Class MainForm
 
 #End Region
 
-#Region "SetOutputFolderToolStripMenuItem"
+#Region "Output Folder"
 
     Private Sub SetOutputFolderToolStripMenuItem_MouseDown(sender As Object, e As MouseEventArgs) Handles SetOutputFolderToolStripMenuItem.MouseDown
         ' A right click clears the output folder instead of choosing one. Remember is unchecked
