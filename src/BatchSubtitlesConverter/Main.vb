@@ -27,7 +27,7 @@ Public Class Main
     Public Shared SubtitleExe As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\SubtitleEdit.exe"
     Public Shared BatchSubtitlesConverterEnvironmentDir As String = System.Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\BatchSubtitlesConverter"
 
-    Public Class Win32_ANSII
+    Public Class Win32_Ansi
         Public Const SHGFI_ICON As UInteger = &H100
         Public Const SHGFI_LARGEICON As UInteger = &H0
         Public Const SHGFI_SMALLICON As UInteger = &H1

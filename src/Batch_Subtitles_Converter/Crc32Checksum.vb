@@ -8,7 +8,7 @@ Public Class Crc32Checksum
     Public Sub New()
         ' Bit-reversed form of the CRC-32 polynomial, which is why the loop shifts right rather
         ' than left.
-        Const CrcUPoly As UInteger = &HEDB88320UI
+        Const ReversedPolynomial As UInteger = &HEDB88320UI
         ReDim table(255)
         Dim crchash As UInteger = 0UI
         ' Each entry is the remainder of byte i after eight shift-and-reduce steps.
@@ -16,7 +16,7 @@ Public Class Crc32Checksum
             crchash = i
             For j As Integer = 8 To 1 Step -1
                 If (crchash And 1) = 1 Then
-                    crchash = (crchash >> 1) Xor CrcUPoly
+                    crchash = (crchash >> 1) Xor ReversedPolynomial
                 Else
                     crchash >>= 1
                 End If

@@ -3,7 +3,7 @@ Imports System.Runtime.InteropServices
 Namespace Batch_Subtitles_Converter
 Public Class ListViewTheme
     Public Const LVM_SETEXTENDEDLISTVIEWSTYLE As Integer = &H1000 + 54
-    Public Const TVS_EX_DOUBLEBUFFER As Integer = &H10000
+    Public Const LVS_EX_DOUBLEBUFFER As Integer = &H10000
 
     <DllImport("uxtheme", CharSet:=CharSet.Unicode)>
     Public Shared Function SetWindowTheme(ByVal hWnd As System.IntPtr, _
@@ -24,7 +24,7 @@ Public Class ListViewTheme
             If _osvers >= 6 Then 'Vista
                 SetWindowTheme(listctrl.Handle, "explorer", Nothing)
                 SendMessage(listctrl.Handle, LVM_SETEXTENDEDLISTVIEWSTYLE, _
-                TVS_EX_DOUBLEBUFFER, TVS_EX_DOUBLEBUFFER)
+                LVS_EX_DOUBLEBUFFER, LVS_EX_DOUBLEBUFFER)
             End If
         Catch ex As Exception
         End Try

@@ -112,7 +112,7 @@ Public Class SHICON
         Public szTypeName As String
     End Structure
 
-    Private Class WIN32_ANSII
+    Private Class WIN32_ANSI
         Public Const SHGFI_LARGEICON As UInteger = &H0
         Public Const SHGFI_SMALLICON As UInteger = &H1
         Public Const SHGFI_ICON As UInteger = &H100

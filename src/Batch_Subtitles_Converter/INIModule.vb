@@ -182,9 +182,9 @@ Module INIModule
         Return Sb.ToString
     End Function
 
-    Private Sub OpenError(ByVal ErroNum As INIErrors)
+    Private Sub OpenError(ByVal ErrorNumber As INIErrors)
         Dim Msg As String = ""
-        Select Case ErroNum
+        Select Case ErrorNumber
             Case INIErrors.INI_EPath
                 Msg = "File Path was not specified!"
             Case INIErrors.INI_EFound
@@ -192,7 +192,7 @@ Module INIModule
             Case INIErrors.INI_ECreate
                 Msg = "File cannot be created!"
         End Select
-        Err.Raise(ErroNum + vbObjectError, , Msg)
+        Err.Raise(ErrorNumber + vbObjectError, , Msg)
     End Sub
 
 End Module
