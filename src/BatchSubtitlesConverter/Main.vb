@@ -259,8 +259,8 @@ Public Class Main
                         toolStripMainMenu.Enabled = False
                         BackgroundWorker_Convert.RunWorkerAsync()
                     ElseIf MsgBoxResults = MsgBoxResult.No Then
-                        Dim opffolder As New FolderBrowserDialog
-                        With opffolder
+                        Dim outputFolderDialog As New FolderBrowserDialog
+                        With outputFolderDialog
                             .Description = "Select output folder for subtitle files:"
                             .ShowNewFolderButton = True
                             .RootFolder = Environment.SpecialFolder.Desktop 'select desktop
@@ -370,13 +370,12 @@ Public Class Main
                             C_ToFPS.Text = changeToSystemDecimalSeparator(C_ToFPS.Text)
                         Catch ex As Exception
                         End Try
-                        Dim set_fps_tmp_val As String = ""
-                        set_fps_tmp_val = Me.C_FromFPS.Text + "-" + Me.C_ToFPS.Text
+                        Dim fpsRange As String = Me.C_FromFPS.Text + "-" + Me.C_ToFPS.Text
                         ' The switch is sent only when both fields hold text. "25-23.976" passes,
                         ' but "25-" or "-23.976" means one side is empty, so no /fps switch is
                         ' sent. Clearing C_FromFPS in the Convert handler relies on this.
-                        If set_fps_tmp_val.StartsWith("-") = False AndAlso set_fps_tmp_val.EndsWith("-") = False Then
-                            SEngine.SE.SEfps = " /fps:" + set_fps_tmp_val
+                        If fpsRange.StartsWith("-") = False AndAlso fpsRange.EndsWith("-") = False Then
+                            SEngine.SE.SEfps = " /fps:" + fpsRange
                         Else
                             SEngine.SE.SEfps = ""
                         End If
@@ -745,8 +744,8 @@ Public Class Main
 
     Private Sub OutputFolderToolStripMenuItem_Click(ByVal sender As System.Object, _
                                                     ByVal e As System.EventArgs) Handles L_OutputFolder.Click
-        Dim opffolder As New FolderBrowserDialog
-        With opffolder
+        Dim outputFolderDialog As New FolderBrowserDialog
+        With outputFolderDialog
             .Description = "Select the output folder for subtitle files:"
             .ShowNewFolderButton = True
             .RootFolder = Environment.SpecialFolder.Desktop 'select desktop
@@ -830,14 +829,14 @@ Public Class Main
         Call AnimateThisText("Batch Subtitles Converter v1.21", Me)
     End Sub
 
-    Private Pluser As Integer = 1
+    Private AnimatedLength As Integer = 1
     Public Function AnimateThisText(ByVal str As String, ByVal Ctrl As Control)
         ' The designer title ends with a space, so it never equals str at start and the animation
         ' always runs. Each tick shows one more character, from 1 up to the full length.
         If Ctrl.Text <> str Then
-            If Pluser <> str.Length + 1 Then
-                Ctrl.Text = str.Substring(0, Pluser)
-                Pluser += 1
+            If AnimatedLength <> str.Length + 1 Then
+                Ctrl.Text = str.Substring(0, AnimatedLength)
+                AnimatedLength += 1
             End If
         Else
             Me.Text = str
@@ -856,7 +855,7 @@ Public Class Main
         End Try
     End Sub
 
-    Private Sub CleanrOutputFolderToolStripMenuItem_Click(ByVal sender As System.Object, _
+    Private Sub CleanOutputFolderToolStripMenuItem_Click(ByVal sender As System.Object, _
                                                           ByVal e As System.EventArgs) Handles L_CleanOutputFolder.Click
         OutputPath = ""
         T_Status.Text = "Output folder path is Cleared! - Converted files will be in the same folder as the source files!"
@@ -864,7 +863,7 @@ Public Class Main
     End Sub
 
     Public IsCancel As Boolean = False
-    Private Sub ListView1_SelectedIndexChanged(ByVal sender As Object, _
+    Private Sub ListView_Files_SelectedIndexChanged(ByVal sender As Object, _
                                                ByVal e As System.EventArgs) Handles ListView_Files.SelectedIndexChanged
         If ListView_Files.SelectedItems.Count = 0 Then
             T_Status.Text = String.Format("Overall files ( {0} )", ListView_Files.Items.Count)
@@ -1026,20 +1025,20 @@ Public Class Main
 
     Public Sub LoadSettings()
         On Error Resume Next
-        Dim ISF As String
+        Dim settingsFile As String
         Dim SectionStr As String = "BatchSubtitlesConverter"
-        ISF = My.Application.Info.DirectoryPath & "\BatchSubtitlesConverter.ini"
+        settingsFile = My.Application.Info.DirectoryPath & "\BatchSubtitlesConverter.ini"
         ' Without the INI file beside the executable, the designer defaults and the format index
         ' set in Load remain.
-        If Not File.Exists(ISF) Then
+        If Not File.Exists(settingsFile) Then
             Exit Sub
         End If
-        Dim Output_Format As String = INIModule.INIRead(ISF, SectionStr, "Format")
-        Dim Output_Encoding As String = INIModule.INIRead(ISF, SectionStr, "Encoding")
-        Dim SetFPS As String = INIModule.INIRead(ISF, SectionStr, "FPS")
-        Dim SetToFPS As String = INIModule.INIRead(ISF, SectionStr, "ToFPS")
-        Dim SearchSubFolders As String = INIModule.INIRead(ISF, SectionStr, "SearchSubFolders")
-        Dim Overwrite As String = INIModule.INIRead(ISF, SectionStr, "OverwriteSubs")
+        Dim Output_Format As String = INIModule.INIRead(settingsFile, SectionStr, "Format")
+        Dim Output_Encoding As String = INIModule.INIRead(settingsFile, SectionStr, "Encoding")
+        Dim SetFPS As String = INIModule.INIRead(settingsFile, SectionStr, "FPS")
+        Dim SetToFPS As String = INIModule.INIRead(settingsFile, SectionStr, "ToFPS")
+        Dim SearchSubFolders As String = INIModule.INIRead(settingsFile, SectionStr, "SearchSubFolders")
+        Dim Overwrite As String = INIModule.INIRead(settingsFile, SectionStr, "OverwriteSubs")
         C_Format.Text = If(Output_Format <> "", Output_Format, "Advanced Sub Station Alpha (*.ass)")
         C_Encoding.Text = If(Output_Encoding <> "", Output_Encoding, "")
         C_FromFPS.Text = If(SetFPS <> "", SetFPS, "")
@@ -1052,14 +1051,14 @@ Public Class Main
 
     Public Sub SaveSettings()
         On Error Resume Next
-        Dim ISF As String, SectionStr As String = "BatchSubtitlesConverter"
-        ISF = My.Application.Info.DirectoryPath & "\BatchSubtitlesConverter.ini"
-        INIModule.INIWrite_Ansi(ISF, SectionStr, "Format", C_Format.Text)
-        INIModule.INIWrite_Ansi(ISF, SectionStr, "Encoding", C_Encoding.Text)
-        INIModule.INIWrite_Ansi(ISF, SectionStr, "FPS", C_FromFPS.Text)
-        INIModule.INIWrite_Ansi(ISF, SectionStr, "ToFPS", C_ToFPS.Text)
-        INIModule.INIWrite_Ansi(ISF, SectionStr, "SearchSubFolders", L_IncludeSubfolders.Checked)
-        INIModule.INIWrite_Ansi(ISF, SectionStr, "OverwriteSubs", L_Overwrite.Checked)
+        Dim settingsFile As String, SectionStr As String = "BatchSubtitlesConverter"
+        settingsFile = My.Application.Info.DirectoryPath & "\BatchSubtitlesConverter.ini"
+        INIModule.INIWrite_Ansi(settingsFile, SectionStr, "Format", C_Format.Text)
+        INIModule.INIWrite_Ansi(settingsFile, SectionStr, "Encoding", C_Encoding.Text)
+        INIModule.INIWrite_Ansi(settingsFile, SectionStr, "FPS", C_FromFPS.Text)
+        INIModule.INIWrite_Ansi(settingsFile, SectionStr, "ToFPS", C_ToFPS.Text)
+        INIModule.INIWrite_Ansi(settingsFile, SectionStr, "SearchSubFolders", L_IncludeSubfolders.Checked)
+        INIModule.INIWrite_Ansi(settingsFile, SectionStr, "OverwriteSubs", L_Overwrite.Checked)
     End Sub
 
     Public Function MousePositionOutsideOfForm() As Boolean

@@ -24,20 +24,20 @@ Partial Class Form_Show_Changelog
     'Kod düzenleyicisinde değiştirmeyin.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.ButtonOK = New System.Windows.Forms.Button()
         Me.CheckBoxWordwrap = New System.Windows.Forms.CheckBox()
         Me.rtChangelog = New System.Windows.Forms.RichTextBox()
         Me.SuspendLayout()
         '
-        'Button1
+        'ButtonOK
         '
-        Me.Button1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button1.Location = New System.Drawing.Point(507, 338)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(75, 23)
-        Me.Button1.TabIndex = 0
-        Me.Button1.Text = "OK"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.ButtonOK.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.ButtonOK.Location = New System.Drawing.Point(507, 338)
+        Me.ButtonOK.Name = "ButtonOK"
+        Me.ButtonOK.Size = New System.Drawing.Size(75, 23)
+        Me.ButtonOK.TabIndex = 0
+        Me.ButtonOK.Text = "OK"
+        Me.ButtonOK.UseVisualStyleBackColor = True
         '
         'CheckBoxWordwrap
         '
@@ -78,7 +78,7 @@ Partial Class Form_Show_Changelog
         Me.ClientSize = New System.Drawing.Size(593, 372)
         Me.Controls.Add(Me.rtChangelog)
         Me.Controls.Add(Me.CheckBoxWordwrap)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.ButtonOK)
         Me.ForeColor = System.Drawing.Color.FromArgb(CType(CType(1, Byte), Integer), CType(CType(1, Byte), Integer), CType(CType(1, Byte), Integer))
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
@@ -95,7 +95,7 @@ Partial Class Form_Show_Changelog
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents ButtonOK As System.Windows.Forms.Button
     Friend WithEvents CheckBoxWordwrap As System.Windows.Forms.CheckBox
     Friend WithEvents rtChangelog As System.Windows.Forms.RichTextBox
 End Class

@@ -1,7 +1,7 @@
 Namespace Batch_Subtitles_Converter
 Public Class Form_Show_Changelog
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
 
         Me.Close()
 
@@ -11,7 +11,7 @@ Public Class Form_Show_Changelog
         rtChangelog.WordWrap = CheckBoxWordwrap.Checked
     End Sub
 
-    Private Sub FormHeight_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form_Show_Changelog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         '--- Form Properties ---
         Me.ResizeRedraw = True
