@@ -830,7 +830,7 @@ Public Class Main
     End Sub
 
     Private AnimatedLength As Integer = 1
-    Public Function AnimateThisText(ByVal str As String, ByVal Ctrl As Control)
+    Public Sub AnimateThisText(ByVal str As String, ByVal Ctrl As Control)
         ' The designer title ends with a space, so it never equals str at start and the animation
         ' always runs. Each tick shows one more character, from 1 up to the full length.
         If Ctrl.Text <> str Then
@@ -843,8 +843,7 @@ Public Class Main
             Timer_Animate.Stop()
             Timer_Animate.Enabled = False
         End If
-        Return str
-    End Function
+    End Sub
 
     Private Sub PictureBox_site_Click(ByVal sender As System.Object, _
                                       ByVal e As System.EventArgs) Handles PictureBox_site.Click

@@ -48,7 +48,7 @@ Public Class EmbeddedAssembly
 
         ' Loading from %Temp% directory ( in case mixed mode Assembly ) 
         Dim isSameVersion As Boolean = False
-        Dim filePath As String = ""
+        Dim filePath As String
         ' Compares the embedded bytes with any file already in the temp folder, so an identical
         ' copy is reused without being written again.
         Using sha1 As New SHA1CryptoServiceProvider()
@@ -57,22 +57,16 @@ Public Class EmbeddedAssembly
             ' The name is appended as-is to the temp folder path, so it must be a bare file name.
             filePath = Path.GetTempPath() + fileName
             If System.IO.File.Exists(filePath) Then
-                Dim [tempDllBytes] As Byte() = System.IO.File.ReadAllBytes(filePath)
-                Dim tempHash As String = BitConverter.ToString(sha1.ComputeHash([tempDllBytes])).Replace("-", String.Empty)
+                Dim tempDllBytes As Byte() = System.IO.File.ReadAllBytes(filePath)
+                Dim tempHash As String = BitConverter.ToString(sha1.ComputeHash(tempDllBytes)).Replace("-", String.Empty)
 
-                If embeddedHash = tempHash Then
-                    isSameVersion = True
-                Else
-                    isSameVersion = False
-                End If
-            Else
-                isSameVersion = False
+                isSameVersion = (embeddedHash = tempHash)
             End If
         End Using
 
         ' Writes the file when it is missing or its hash differs, overwriting the older copy.
         If isSameVersion = False Then
-            [IO].File.WriteAllBytes(filePath, bytes)
+            File.WriteAllBytes(filePath, bytes)
         End If
 
         ' Loaded from the file path so the assembly comes from disk rather than from a byte array.
@@ -120,27 +114,21 @@ Public Class EmbeddedAssembly
 
         ' Loading from %Temp% directory ( in case mixed mode Assembly ) 
         Dim isSameVersion As Boolean = False
-        Dim filePath As String = ""
+        Dim filePath As String
         Using sha1 As New SHA1CryptoServiceProvider()
 
             Dim embeddedHash As String = BitConverter.ToString(sha1.ComputeHash(embeddedResourceBytes)).Replace("-", String.Empty)
             filePath = Path.GetTempPath() + fileName
             If System.IO.File.Exists(filePath) Then
-                Dim [tempDllBytes] As Byte() = System.IO.File.ReadAllBytes(filePath)
-                Dim tempHash As String = BitConverter.ToString(sha1.ComputeHash([tempDllBytes])).Replace("-", String.Empty)
+                Dim tempDllBytes As Byte() = System.IO.File.ReadAllBytes(filePath)
+                Dim tempHash As String = BitConverter.ToString(sha1.ComputeHash(tempDllBytes)).Replace("-", String.Empty)
 
-                If embeddedHash = tempHash Then
-                    isSameVersion = True
-                Else
-                    isSameVersion = False
-                End If
-            Else
-                isSameVersion = False
+                isSameVersion = (embeddedHash = tempHash)
             End If
         End Using
 
         If isSameVersion = False Then
-            [IO].File.WriteAllBytes(filePath, embeddedResourceBytes)
+            File.WriteAllBytes(filePath, embeddedResourceBytes)
         End If
 
         assm = Reflection.Assembly.LoadFile(filePath)

@@ -17,12 +17,7 @@ Public Class GetaLic
         System.Diagnostics.Process.Start(e.LinkText)
     End Sub
 
-    ''' <summary>
-    ''' Always returns Nothing, so callers ignore the result.
-    ''' </summary>
-    Public Function SetTextColorInRichTextBox(ByVal str As String, ByVal strColor As Color, ByVal RichTextBoxControl As RichTextBox, Optional ByVal fontType As FontStyle = FontStyle.Bold)
-        Dim selectedText As String = str
-        Dim starSearchFrom As Integer = 0
+    Public Sub SetTextColorInRichTextBox(ByVal selectedText As String, ByVal strColor As Color, ByVal RichTextBoxControl As RichTextBox, Optional ByVal fontType As FontStyle = FontStyle.Bold)
         Dim endSearchAt As Integer = RichTextBoxControl.TextLength
         Dim prevIndex As Integer = 0
         ' A phrase that is absent gives -1, so the loop below never runs.
@@ -39,8 +34,7 @@ Public Class GetaLic
 
         ' Leaves no text selected after the last styled match.
         RichTextBoxControl.SelectionLength = 0
-        Return Nothing
-    End Function
+    End Sub
 
     Private Sub ButtonGetLicense_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonGetLicense.Click
         ' If the browser cannot start, the message below names the site and an email contact

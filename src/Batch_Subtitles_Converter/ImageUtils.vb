@@ -78,8 +78,7 @@ Module ImageUtils
     Public Function ImageToIcon(ByVal Img As Image, Optional ByVal xDpi As Single = Nothing, Optional ByVal yDpi As Single = Nothing) As Icon
         If Img IsNot Nothing Then
             Try
-                Dim bmp As Image = Img
-                Using target As New Bitmap(bmp)
+                Using target As New Bitmap(Img)
                     ' Resolution is only changed when at least one value is non-zero; a value left
                     ' out keeps the source's resolution on that axis.
                     If xDpi <> Nothing Or yDpi <> Nothing Then

@@ -132,13 +132,11 @@ Public Class LicLoader
     Private Function GetSystemCode() As String
         Try
             Logger("GetSystemCode", True)
-            Dim DrvRoot As String = ""
+            Dim DrvRoot As String = Environment.GetFolderPath(Environment.SpecialFolder.Windows)
             Dim _result As String = ""
-            DrvRoot = Environment.GetFolderPath(Environment.SpecialFolder.Windows).ToString
-            Dim _index As Integer = -1
-            _index = HDDInfo.FindIndex(Function(n) n.Root.ToLower = System.IO.Path.GetPathRoot(DrvRoot).Replace("\", "").ToLower)
+            Dim _index As Integer = HDDInfo.FindIndex(Function(n) n.Root.ToLower = System.IO.Path.GetPathRoot(DrvRoot).Replace("\", "").ToLower)
             If _index >= 0 Then
-                _result = ConvertStringToHex(HDiskInfo.GetSerialNumber(_index), System.Text.Encoding.Default).ToString
+                _result = ConvertStringToHex(HDiskInfo.GetSerialNumber(_index), System.Text.Encoding.Default)
                 Logger(_result, True)
             End If
             Return _result
@@ -154,16 +152,14 @@ Public Class LicLoader
         Try
             Logger("GetPortableCode", True)
             m_IsPortable = False
-            Dim EXERoot As String = ""
+            Dim EXERoot As String = System.IO.Path.GetPathRoot(Application.ExecutablePath)
             Dim _result As String = ""
-            EXERoot = System.IO.Path.GetPathRoot(Application.ExecutablePath)
-            Dim _index As Integer = -1
 
-            _index = HDDInfo.FindIndex(Function(n) n.Root.ToLower = EXERoot.Replace("\", "").ToLower)
+            Dim _index As Integer = HDDInfo.FindIndex(Function(n) n.Root.ToLower = EXERoot.Replace("\", "").ToLower)
             If _index >= 0 Then
                 If HDiskInfo.GetMediaType(_index) = "External" Then
                     m_IsPortable = True
-                    _result = ConvertStringToHex(HDiskInfo.GetSerialNumber(_index), System.Text.Encoding.Default).ToString
+                    _result = ConvertStringToHex(HDiskInfo.GetSerialNumber(_index), System.Text.Encoding.Default)
                     Logger(_result, True)
                 End If
             End If
@@ -186,7 +182,7 @@ Public Class LicLoader
             m_SysCode = GetSystemCode()
             m_PorCode = GetPortableCode()
 
-            Dim L As Integer = 0
+            Dim lineNumber As Integer = 0
             RegInfo = Nothing
 
             Dim text As String = ReadAllText(licFile)
@@ -195,7 +191,7 @@ Public Class LicLoader
                 If line = "" Then Continue For
                 line = line.Trim
                 If line = "" Then Continue For
-                Select Case L
+                Select Case lineNumber
                     Case 1
                         RegInfo.UserName = line
                     Case 2
@@ -206,10 +202,8 @@ Public Class LicLoader
                         If line.StartsWith("======") Then Exit Select
                         RegInfo.RegKey &= line
                 End Select
-                L += 1
+                lineNumber += 1
             Next
-
-            Dim I As Integer = 0
 
 
             If String.IsNullOrEmpty(RegInfo.RegCode) Then
@@ -231,7 +225,7 @@ Public Class LicLoader
 
             'verify registration key
             Logger("HDDDrives", True)
-            Dim HDDs = HDDInfo.FindAll(Function(n) ConvertStringToHex(n.Code, System.Text.Encoding.Default).ToString = RegInfo.RegCode)
+            Dim HDDs = HDDInfo.FindAll(Function(n) ConvertStringToHex(n.Code, System.Text.Encoding.Default) = RegInfo.RegCode)
             If HDDs IsNot Nothing Then
                 For Each _hdd As HDDInfos In HDDs
                     If m_IsPortable Then

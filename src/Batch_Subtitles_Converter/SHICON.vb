@@ -16,7 +16,6 @@ Public Class SHICON
     ''' </summary>
     Public Shared Function GetIconAndCacheIt(ByVal filepath As String, ByVal imgList As ImageList) As String
         Try
-            Dim spath As String = filepath
             Dim nflags As UInteger
 
             Dim shfi As New SHFILEINFO()
@@ -26,10 +25,10 @@ Public Class SHICON
                 nflags = WIN32_UNICODE.SHGFI_ICON Or WIN32_UNICODE.SHGFI_SMALLICON
                 ' The size argument lets the shell check the structure, so SHFILEINFO must keep
                 ' its field order and fixed string lengths.
-                WIN32_UNICODE.SHGetFileInfoW(spath, 0, shfi, CUInt(Marshal.SizeOf(shfi)), nflags)
+                WIN32_UNICODE.SHGetFileInfoW(filepath, 0, shfi, CUInt(Marshal.SizeOf(shfi)), nflags)
             Else
                 nflags = WIN32_UNICODE.SHGFI_ICON Or WIN32_UNICODE.SHGFI_LARGEICON
-                WIN32_UNICODE.SHGetFileInfoW(spath, 0, shfi, CUInt(Marshal.SizeOf(shfi)), nflags)
+                WIN32_UNICODE.SHGetFileInfoW(filepath, 0, shfi, CUInt(Marshal.SizeOf(shfi)), nflags)
             End If
 
             Dim icn As Icon = Icon.FromHandle(shfi.hIcon)
@@ -61,19 +60,14 @@ Public Class SHICON
     '///////////////////////////////////////////////////////////////////////////////
     Private Shared Function GetBitmap(ByVal icon As Icon) As Bitmap
         ' Nothing in gives Nothing out. Otherwise the bitmap has the icon's own width and height.
-        Dim ico As Icon = icon
         If icon Is Nothing Then
             Return Nothing
         End If
 
-        Dim bmp As New Bitmap(ico.Width, ico.Height)
-        Dim gr As Graphics
-
-        gr = Graphics.FromImage(bmp)
-        gr.DrawIcon(ico, 0, 0)
+        Dim bmp As New Bitmap(icon.Width, icon.Height)
+        Dim gr As Graphics = Graphics.FromImage(bmp)
+        gr.DrawIcon(icon, 0, 0)
         gr.Dispose()
-
-        ico = Nothing
 
         Return bmp
     End Function
@@ -135,6 +129,5 @@ Public Class SHICON
         Public Shared Function DestroyIcon(ByVal hIcon As IntPtr) As Boolean
         End Function
     End Class
-    Private nIndex As Integer = -1
 End Class
 End Namespace
