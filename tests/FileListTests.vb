@@ -44,16 +44,16 @@ Public Class FileListTests
         Dim edit As EditWhiteList = My.MyProject.Forms.EditWhiteList
         Try
             CallPrivate(edit, "WhiteList_Load", Nothing, EventArgs.Empty)
-            Assert.Equal(MainForm.SubtitleFormat, edit.TextBoxWhiteList.Text)
+            Assert.Equal(MainForm.SubtitleFilesPattern, edit.TextBoxWhiteList.Text)
             edit.TextBoxWhiteList.Text = "*.vtt;*.ass"
             CallPrivate(edit, "ButtonOK_Click", Nothing, EventArgs.Empty)
             AddFiles(form, WriteFile(folder, "a.srt", Srt), WriteFile(folder, "b.vtt", Vtt))
             Assert.Equal({"b.vtt"}, Names(form))
             CallPrivate(edit, "ButtonReset_Click", Nothing, EventArgs.Empty)
-            Assert.Equal(MainForm.SubtitleFormat, edit.TextBoxWhiteList.Text)
-            Assert.Equal("*.vtt;*.ass", MainForm.WhitelistFormat)
+            Assert.Equal(MainForm.SubtitleFilesPattern, edit.TextBoxWhiteList.Text)
+            Assert.Equal("*.vtt;*.ass", MainForm.WhitelistPattern)
         Finally
-            MainForm.WhitelistFormat = MainForm.SubtitleFormat
+            MainForm.WhitelistPattern = MainForm.SubtitleFilesPattern
         End Try
     End Sub
 

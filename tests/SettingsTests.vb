@@ -9,7 +9,7 @@ Public Class SettingsTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         IO.File.Delete(SettingsFile())
-        MainForm.WhitelistFormat = MainForm.SubtitleFormat
+        MainForm.WhitelistPattern = MainForm.SubtitleFilesPattern
     End Sub
 
     <Fact>
@@ -26,15 +26,15 @@ Public Class SettingsTests
         form.RemoveEmptyLineBreaksToolStripMenuItem.Checked = True
         SetField(form, "OutputFolder", folder)
         form.RememberOutputFolderToolStripMenuItem.Checked = True
-        MainForm.WhitelistFormat = "*.srt;*.vtt"
+        MainForm.WhitelistPattern = "*.srt;*.vtt"
         form.SaveSettings()
-        MainForm.WhitelistFormat = MainForm.SubtitleFormat
+        MainForm.WhitelistPattern = MainForm.SubtitleFilesPattern
 
         form = StartMainForm()
         Assert.Equal({"WebVTT", "25", "30", "00:00:01.500", "Show Later"}, {form.ComboBoxFormat.Text, form.ComboBoxInputFPS.Text, form.ComboBoxOutputFPS.Text, form.TimeUpDownAdjustTime.MaskedTextBox.Text, form.ComboBoxAdjustTime.Text})
         Assert.Equal({True, True, False, True, True}, {form.SearchSubfoldersToolStripMenuItem.Checked, form.OverwriteFilesToolStripMenuItem.Checked, form.RemoveUneededSpacesToolStripMenuItem.Checked, form.RemoveEmptyLineBreaksToolStripMenuItem.Checked, form.RememberOutputFolderToolStripMenuItem.Checked})
         Assert.Equal(folder, GetField(form, "OutputFolder"))
-        Assert.Equal("*.srt;*.vtt", MainForm.WhitelistFormat)
+        Assert.Equal("*.srt;*.vtt", MainForm.WhitelistPattern)
 
         form.ResetSettingsToolStripMenuItem.PerformClick()
         Assert.Equal({"AdvancedSubStationAlpha", "", "00:00:00.000"}, {form.ComboBoxFormat.Text, form.ComboBoxInputFPS.Text, form.TimeUpDownAdjustTime.MaskedTextBox.Text})

@@ -20,7 +20,7 @@ Public Class Main
     ''' These are the extensions accepted by the add worker and the Add files dialog. With "*"
     ''' removed, each is compared against the end of the lower-cased path.
     ''' </summary>
-    Public Shared SubtitleFormat As String = "*.srt;*.wsrt;*.xml;*.txt;*.ass;*.aqt;*.stp;*.cac;*.crk;*.csv;*.STL;*.sub;*.rtf;*.fcpxml;*.ttxt;*.ats;*.itt;*.dfxp;*.json;*.lrc;*.mpl;*.caption;*.rt;*.smi;*.scc;*.html;*.ssa;*.sif;*.tek;*.subtitle;*.xsubtitle;*.trs;*.tmx;*.tts;*.usf;*.utx;*.vtt;*.sbv;*.zeg;*.titl;*.cip;*.C;*.asc;*.pst;*.pac;*.890;*.spt;*.WSB;*.cap;*.cin;*.ult;*uld;*.sst;*.mks;*.sup;*.dost;*.mkv;*.son"
+    Public Shared SubtitleFilesPattern As String = "*.srt;*.wsrt;*.xml;*.txt;*.ass;*.aqt;*.stp;*.cac;*.crk;*.csv;*.STL;*.sub;*.rtf;*.fcpxml;*.ttxt;*.ats;*.itt;*.dfxp;*.json;*.lrc;*.mpl;*.caption;*.rt;*.smi;*.scc;*.html;*.ssa;*.sif;*.tek;*.subtitle;*.xsubtitle;*.trs;*.tmx;*.tts;*.usf;*.utx;*.vtt;*.sbv;*.zeg;*.titl;*.cip;*.C;*.asc;*.pst;*.pac;*.890;*.spt;*.WSB;*.cap;*.cin;*.ult;*uld;*.sst;*.mks;*.sup;*.dost;*.mkv;*.son"
     ''' <summary>
     ''' The converter is written here from resources before each run and deleted afterwards.
     ''' </summary>
@@ -726,7 +726,7 @@ Public Class Main
         Dim OpenFileDialog As New OpenFileDialog
         With OpenFileDialog
             .FileName = ""
-            .Filter = "Supported files|" + SubtitleFormat + "|All files (*.*)|*.*"
+            .Filter = "Supported files|" + SubtitleFilesPattern + "|All files (*.*)|*.*"
             .Multiselect = True
             .CheckFileExists = True
             If .ShowDialog() = DialogResult.OK Then
@@ -944,9 +944,9 @@ Public Class Main
         For Each i As String In FilesList
             If My.Computer.FileSystem.FileExists(i) Then
                 If FindMySpecificStringInListView(i, ListView_Files) = False Then
-                    ' A file is added once for each SubtitleFormat extension that its lower-cased
-                    ' path ends with, the extension lower-cased too.
-                    For Each str As String In SubtitleFormat.Split(";")
+                    ' A file is added once for each SubtitleFilesPattern extension that its
+                    ' lower-cased path ends with, the extension lower-cased too.
+                    For Each str As String In SubtitleFilesPattern.Split(";")
                         If i.ToLower.EndsWith(str.Replace("*", "").ToLower) Then
                             Call GetIcons(i)
                         End If
@@ -996,7 +996,7 @@ Public Class Main
     End Sub
 
     Public Sub ProcessFile(ByVal path As String)
-        For Each str As String In SubtitleFormat.Split(";")
+        For Each str As String In SubtitleFilesPattern.Split(";")
             If path.ToLower.EndsWith(str.Replace("*", "").ToLower) AndAlso Not FindMySpecificStringInListView(path, ListView_Files) Then
                 Call GetIcons(path)
             End If

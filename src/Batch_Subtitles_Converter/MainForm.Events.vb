@@ -36,7 +36,7 @@ Partial Public Class MainForm
             ' Only the output folder and the whitelist go through the Unicode writer; all the keys
             ' above use the ANSI writer.
             INIModule.INIWrite_Unicode(filename, section, "OutputFolder", OutputFolder)
-            INIModule.INIWrite_Unicode(filename, section, "Whitelist", WhitelistFormat)
+            INIModule.INIWrite_Unicode(filename, section, "Whitelist", WhitelistPattern)
         End If
     End Sub
 #End Region
@@ -344,7 +344,7 @@ Partial Public Class MainForm
             If System.IO.File.Exists(item) Then
                 ' Add one file - make sure to check for duplicate items.
                 If Not FindExactStringInListViewTag(item, ListViewFiles) Then
-                    For Each whitelistExtension In WhitelistFormat.Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)
+                    For Each whitelistExtension In WhitelistPattern.Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)
                         If m_Cancel Then
                             Exit For
                         End If
@@ -387,8 +387,8 @@ Partial Public Class MainForm
             ElseIf System.IO.Directory.Exists(item) Then
                 ' Search inside folders for files..
                 m_SearchInsideFolders = New SearchInsideFolders(item, SearchSubFolders)
-                ' A folder search uses SubtitleFormatArray, not the whitelist.
-                m_SearchInsideFolders.SearchFor = SubtitleFormatArray
+                ' A folder search uses SubtitleExtensions, not the whitelist.
+                m_SearchInsideFolders.SearchFor = SubtitleExtensions
                 m_SearchInsideFolders.Search()
                 For Each sub_item As KeyValuePair(Of String, Long) In m_SearchInsideFolders.Files
                     If m_Cancel Then
@@ -519,7 +519,7 @@ Partial Public Class MainForm
             .FilterIndex = 1
             ' The whitelist is used as the dialog filter pattern, so it must stay a
             ' semicolon-separated pattern list such as "*.srt;*.ass".
-            .Filter = "Supported files|" & WhitelistFormat & "|All files (*.*)|*.*"
+            .Filter = "Supported files|" & WhitelistPattern & "|All files (*.*)|*.*"
             .Multiselect = True
             .CheckFileExists = True
 

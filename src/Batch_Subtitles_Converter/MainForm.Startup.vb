@@ -7,19 +7,19 @@ Partial Public Class MainForm
 #Region "File Types and Start-up Checks"
 
     ''' <summary>
-    ''' Filter pattern for the file dialog. It must list the same extensions as SubtitleFormatArray,
+    ''' Filter pattern for the file dialog. It must list the same extensions as SubtitleExtensions,
     ''' so add or remove a format in both.
     ''' </summary>
-    Public Shared SubtitleFormat As String = "*.c;*.890;*.aqt;*.asc;*.ass;*.ats;*.cac;*.cap;*.caption;*.cin;*.cip;*.crk;*.csv;*.detx;*.dfxp;*.dost;*.edl;*.fcpxml;*.flc;*.gst;*.html;*.imtpro;*.itt;*.json;*.lrc;*.mks;*.mkv;*.mpl;*.pac;*.pjs;*.pst;*.rt;*.rtf;*.sbv;*.scc;*.sif;*.smi;*.son;*.spt;*.srt;*.ssa;*.sst;*.stl;*.stp;*.sub;*.subtitle;*.sup;*.tek;*.titl;*.tmx;*.trs;*.tts;*.ttxt;*.txt;*.ult;*.uld;*.usf;*.utx;*.vtt;*.wsb;*.wsrt;*.xif;*.xml;*.xsubtitle;*.zeg"
+    Public Shared SubtitleFilesPattern As String = "*.c;*.890;*.aqt;*.asc;*.ass;*.ats;*.cac;*.cap;*.caption;*.cin;*.cip;*.crk;*.csv;*.detx;*.dfxp;*.dost;*.edl;*.fcpxml;*.flc;*.gst;*.html;*.imtpro;*.itt;*.json;*.lrc;*.mks;*.mkv;*.mpl;*.pac;*.pjs;*.pst;*.rt;*.rtf;*.sbv;*.scc;*.sif;*.smi;*.son;*.spt;*.srt;*.ssa;*.sst;*.stl;*.stp;*.sub;*.subtitle;*.sup;*.tek;*.titl;*.tmx;*.trs;*.tts;*.ttxt;*.txt;*.ult;*.uld;*.usf;*.utx;*.vtt;*.wsb;*.wsrt;*.xif;*.xml;*.xsubtitle;*.zeg"
     ''' <summary>
     ''' Extension list compared against file names, as opposed to the dialog pattern above.
     ''' </summary>
-    Public Shared SubtitleFormatArray() As String = {".c", ".890", ".aqt", ".asc", ".ass", ".ats", ".cac", ".cap", ".caption", ".cin", ".cip", ".crk", ".csv", ".detx", ".dfxp", ".dost", ".edl", ".fcpxml", ".flc", ".gst", ".html", ".imtpro", ".itt", ".json", ".lrc", ".mks", ".mkv", ".mpl", ".pac", ".pjs", ".pst", ".rt", ".rtf", ".sbv", ".scc", ".sif", ".smi", ".son", ".spt", ".srt", ".ssa", ".sst", ".stl", ".stp", ".sub", ".subtitle", ".sup", ".tek", ".titl", ".tmx", ".trs", ".tts", ".ttxt", ".txt", ".ult", ".uld", ".usf", ".utx", ".vtt", ".wsb", ".wsrt", ".xif", ".xml", ".xsubtitle", ".zeg"}
+    Public Shared SubtitleExtensions() As String = {".c", ".890", ".aqt", ".asc", ".ass", ".ats", ".cac", ".cap", ".caption", ".cin", ".cip", ".crk", ".csv", ".detx", ".dfxp", ".dost", ".edl", ".fcpxml", ".flc", ".gst", ".html", ".imtpro", ".itt", ".json", ".lrc", ".mks", ".mkv", ".mpl", ".pac", ".pjs", ".pst", ".rt", ".rtf", ".sbv", ".scc", ".sif", ".smi", ".son", ".spt", ".srt", ".ssa", ".sst", ".stl", ".stp", ".sub", ".subtitle", ".sup", ".tek", ".titl", ".tmx", ".trs", ".tts", ".ttxt", ".txt", ".ult", ".uld", ".usf", ".utx", ".vtt", ".wsb", ".wsrt", ".xif", ".xml", ".xsubtitle", ".zeg"}
     ''' <summary>
     ''' Starts as the full format list. LoadSettings replaces it only when the ini holds a non-blank
     ''' "Whitelist" value.
     ''' </summary>
-    Public Shared WhitelistFormat As String = SubtitleFormat
+    Public Shared WhitelistPattern As String = SubtitleFilesPattern
     Private Sub CheckExecutableName()
         Try
             ' The file name is compared exactly, so a renamed executable refuses to start.
@@ -125,7 +125,7 @@ Partial Public Class MainForm
 
                         .FileName = ""
                         .FilterIndex = 1
-                        .Filter = "Supported files|" + WhitelistFormat + "|" + "All files (*.*)|*.*"
+                        .Filter = "Supported files|" + WhitelistPattern + "|" + "All files (*.*)|*.*"
                         .Multiselect = True
                         .CheckFileExists = True
 
@@ -227,7 +227,7 @@ Partial Public Class MainForm
         ' The ini is read from the executable's folder, not from the environment directory used
         ' for the licence.
         Dim BatchSubtitlesConverterSettingsFile As String = String.Concat(My.Application.Info.DirectoryPath, "\BatchSubtitlesConverter.ini")
-        ' Without an ini the designer defaults stay and WhitelistFormat keeps the full format
+        ' Without an ini the designer defaults stay and WhitelistPattern keeps the full format
         ' list.
         If Not System.IO.File.Exists(BatchSubtitlesConverterSettingsFile) Then
             Return
@@ -266,7 +266,7 @@ Partial Public Class MainForm
         Me.RememberOutputFolderToolStripMenuItem.Checked = (rememberOutputFolder.ToLower = "true")
         OutputFolder = outputFolder1
         ' A whitelist of only spaces is ignored so the dialog filter never ends up blank.
-        If whitelist.Replace(" ", "") <> "" Then WhitelistFormat = whitelist
+        If whitelist.Replace(" ", "") <> "" Then WhitelistPattern = whitelist
         ' With no output folder, remembering it is disabled and unchecked, overriding the value
         ' read earlier.
         If OutputFolder = "" Then
