@@ -1076,7 +1076,7 @@ Public Class Main
                                        ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView_Files.MouseUp
         ' The context menu opens only when the right click lands on a row.
         If e.Button = MouseButtons.Right AndAlso ListView_Files.GetItemAt(e.X, e.Y) IsNot Nothing Then
-            ContextMenuStrip_Menu.Show(DirectCast(ListView_Files, Control), e.Location.X, e.Location.Y)
+            ContextMenuStrip_Menu.Show(ListView_Files, e.Location.X, e.Location.Y)
         End If
     End Sub
 

@@ -362,9 +362,9 @@ Public Partial Class EditFont
 
                 If outlineWidth > 0 Then
                     If isSubStationAlpha Then
-                        g.DrawPath(New Pen(panelBackColor.BackColor, CSng(outlineWidth)), p)
+                        g.DrawPath(New Pen(panelBackColor.BackColor, outlineWidth), p)
                     Else
-                        g.DrawPath(New Pen(panelOutlineColor.BackColor, CSng(outlineWidth)), p)
+                        g.DrawPath(New Pen(panelOutlineColor.BackColor, outlineWidth), p)
                     End If
                 End If
             End If

@@ -242,8 +242,8 @@ Partial Public Class MainForm
         Dim outputFileType As String = INIModule.INIRead(BatchSubtitlesConverterSettingsFile, BatchSubtitlesConverter, "Format")
         Dim inputFps As String = INIModule.INIRead(BatchSubtitlesConverterSettingsFile, BatchSubtitlesConverter, "FPS")
         Dim outputFps As String = INIModule.INIRead(BatchSubtitlesConverterSettingsFile, BatchSubtitlesConverter, "ToFPS")
-        Dim timeCode As String = INIModule.INIRead(BatchSubtitlesConverterSettingsFile, BatchSubtitlesConverter, "Time")
-        Dim timeCodeSet As String = INIModule.INIRead(BatchSubtitlesConverterSettingsFile, BatchSubtitlesConverter, "TimeSet")
+        Dim timeShift As String = INIModule.INIRead(BatchSubtitlesConverterSettingsFile, BatchSubtitlesConverter, "Time")
+        Dim timeShiftDirection As String = INIModule.INIRead(BatchSubtitlesConverterSettingsFile, BatchSubtitlesConverter, "TimeSet")
         Dim speedPercent As String = INIModule.INIRead(BatchSubtitlesConverterSettingsFile, BatchSubtitlesConverter, "Speed")
         Dim searchSubFolders As String = INIModule.INIRead(BatchSubtitlesConverterSettingsFile, BatchSubtitlesConverter, "SearchSubFolders")
         Dim whitelist As String = INIModule.INIRead(BatchSubtitlesConverterSettingsFile, BatchSubtitlesConverter, "Whitelist")
@@ -254,8 +254,8 @@ Partial Public Class MainForm
         ComboBoxOutputFPS.Text = outputFps
         ' The shift is stored in milliseconds. Val reads the leading number and gives 0 for empty
         ' or non-numeric text, e.g. "1500" becomes 1.5 seconds.
-        TimeUpDownAdjustTime.TimeCode = Nikse.SubtitleEdit.Core.TimeCode.FromSeconds(CDbl(Val(timeCode)) / 1000.0)
-        ComboBoxAdjustTime.Text = timeCodeSet
+        TimeUpDownAdjustTime.TimeCode = TimeCode.FromSeconds(Val(timeShift) / 1000.0)
+        ComboBoxAdjustTime.Text = timeShiftDirection
         ' Only "true", in any letter case, checks the item. Anything else, including empty,
         ' unchecks it.
         Me.SearchSubfoldersToolStripMenuItem.Checked = (searchSubFolders.ToLower = "true")
