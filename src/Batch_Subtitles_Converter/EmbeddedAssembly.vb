@@ -17,12 +17,7 @@ Public Class EmbeddedAssembly
     ''' <param name="embeddedResource">Full name of embedded </param>
     ''' <param name="fileName"></param>
     Public Shared Sub Load(embeddedResource As String, fileName As String)
-
-        If dic Is Nothing Then
-            dic = New Dictionary(Of String, [Assembly])()
-        End If
-        Dim bytes As Byte() = Nothing
-        Dim assm As [Assembly] = Nothing
+        Dim bytes As Byte()
 
         ' Loading from Embedded resource 
         Dim _assembly As [Assembly] = [Assembly].GetExecutingAssembly()
@@ -34,44 +29,9 @@ Public Class EmbeddedAssembly
             End If
             bytes = New Byte(CInt(stm.Length - 1)) {}
             stm.Read(bytes, 0, CInt(stm.Length))
-
-            ' Any exception from the in-memory load is swallowed, so the temp-file path below runs
-            ' instead.
-            Try
-                assm = [Assembly].Load(bytes)
-                dic.Add(assm.FullName, assm)
-                ' Returning here skips the temp file entirely.
-                Return
-            Catch ex As Exception
-            End Try
         End Using
 
-        ' Loading from %Temp% directory ( in case mixed mode Assembly ) 
-        Dim isSameVersion As Boolean = False
-        Dim filePath As String
-        ' Compares the embedded bytes with any file already in the temp folder, so an identical
-        ' copy is reused without being written again.
-        Using sha1 As New SHA1CryptoServiceProvider()
-
-            Dim embeddedHash As String = BitConverter.ToString(sha1.ComputeHash(bytes)).Replace("-", String.Empty)
-            ' The name is appended as-is to the temp folder path, so it must be a bare file name.
-            filePath = Path.GetTempPath() + fileName
-            If System.IO.File.Exists(filePath) Then
-                Dim tempDllBytes As Byte() = System.IO.File.ReadAllBytes(filePath)
-                Dim tempHash As String = BitConverter.ToString(sha1.ComputeHash(tempDllBytes)).Replace("-", String.Empty)
-
-                isSameVersion = (embeddedHash = tempHash)
-            End If
-        End Using
-
-        ' Writes the file when it is missing or its hash differs, overwriting the older copy.
-        If isSameVersion = False Then
-            File.WriteAllBytes(filePath, bytes)
-        End If
-
-        ' Loaded from the file path so the assembly comes from disk rather than from a byte array.
-        assm = Reflection.Assembly.LoadFile(filePath)
-        dic.Add(assm.FullName, assm)
+        Load(bytes, fileName)
     End Sub
 
     ''' <summary>
@@ -103,8 +63,8 @@ Public Class EmbeddedAssembly
         End If
         Dim assm As [Assembly] = Nothing
 
-        ' As in the other overload, a failed in-memory load (a mixed-mode assembly) goes on to the
-        ' temp-file path below, and a successful one returns here.
+        ' Any exception from the in-memory load (a mixed-mode assembly) is swallowed, so the
+        ' temp-file path below runs instead; a successful load returns here and skips it.
         Try
             assm = [Assembly].Load(embeddedResourceBytes)
             dic.Add(assm.FullName, assm)
@@ -115,9 +75,12 @@ Public Class EmbeddedAssembly
         ' Loading from %Temp% directory ( in case mixed mode Assembly ) 
         Dim isSameVersion As Boolean = False
         Dim filePath As String
+        ' Compares the embedded bytes with any file already in the temp folder, so an identical
+        ' copy is reused without being written again.
         Using sha1 As New SHA1CryptoServiceProvider()
 
             Dim embeddedHash As String = BitConverter.ToString(sha1.ComputeHash(embeddedResourceBytes)).Replace("-", String.Empty)
+            ' The name is appended as-is to the temp folder path, so it must be a bare file name.
             filePath = Path.GetTempPath() + fileName
             If System.IO.File.Exists(filePath) Then
                 Dim tempDllBytes As Byte() = System.IO.File.ReadAllBytes(filePath)
@@ -127,10 +90,12 @@ Public Class EmbeddedAssembly
             End If
         End Using
 
+        ' Writes the file when it is missing or its hash differs, overwriting the older copy.
         If isSameVersion = False Then
             File.WriteAllBytes(filePath, embeddedResourceBytes)
         End If
 
+        ' Loaded from the file path so the assembly comes from disk rather than from a byte array.
         assm = Reflection.Assembly.LoadFile(filePath)
         dic.Add(assm.FullName, assm)
     End Sub
